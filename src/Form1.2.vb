@@ -4,8 +4,6 @@ Imports System.IO
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private ProgressFile As String
-
     ''' <summary>
     ''' Finds the stress at exceedance ExcVal by interpolating linearly in log10(exceedance). Exc
     ''' must be decreasing and every value must be above zero. If no pair brackets ExcVal, the

@@ -47,6 +47,9 @@ Module Module1
     Public Analysis_points_DLL() As Double
     Public Npoints_DLL As Integer
 
+    Public SFPoF_R() As Double
+    Public Analysis_points_R() As Double
+
     Public ProjectToSave As Boolean = False
 
     Public ProjectNotes() As String

@@ -1,0 +1,2 @@
+Public Class CrackSizeInspection
+End Class

@@ -1,0 +1,2 @@
+Public Class Form5
+End Class

@@ -1,0 +1,2 @@
+Public Class PeakStressInputData
+End Class

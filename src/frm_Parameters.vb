@@ -1,0 +1,2 @@
+Public Class frm_Parameters
+End Class
