@@ -26,11 +26,12 @@ Public Module UI
     ''' <summary>Queues an answer for the next file dialog: types the path and presses Open or Save.</summary>
     Public Sub AnswerFile(path As String)
         answers.Add(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(
-            Function(f) f.GetType().FullName.Contains("FileDialog"),
+            Function(f) f.GetType().FullName.EndsWith("CommonDialog+DialogForm"),
             Sub(f)
-                Dim name = Find(Of ComboBox)(f).First(Function(c) c.Name = "" OrElse c.Name.IndexOf("file", StringComparison.OrdinalIgnoreCase) >= 0)
-                name.Text = path
-                Find(Of Button)(f).First(Function(b) b.Text.Replace("&", "") = "Open" OrElse b.Text.Replace("&", "") = "Save").PerformClick()
+                Const all = BindingFlags.NonPublic Or BindingFlags.Instance
+                Dim dialog = f.GetType().GetField("owner", all).GetValue(f)
+                CType(GetType(FileDialog).GetField("fileNameComboBox", all).GetValue(dialog), ComboBox).Text = path
+                CType(GetType(FileDialog).GetField("openSaveButton", all).GetValue(dialog), Button).PerformClick()
             End Sub))
         poll.Start()
     End Sub
@@ -43,6 +44,36 @@ Public Module UI
         Next
         Return all
     End Function
+
+    ''' <summary>Presses a mouse button on a control or tool strip item, as the user's click does.</summary>
+    Public Sub MouseDown(target As Object, Optional button As MouseButtons = MouseButtons.Left)
+        Dim args As New MouseEventArgs(button, 1, 5, 5, 0)
+        target.GetType().GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {GetType(MouseEventArgs)}, Nothing).Invoke(target, {args})
+    End Sub
+
+    ''' <summary>
+    ''' A small consistent project in Module1's globals (US units): crack growth past the residual
+    ''' strength table's last size, EIFS to CDF 0.999999999, falling stress exceedance and residual
+    ''' strength, lognormal POD, one inspection at 20000 flight hours.
+    ''' </summary>
+    Public Sub SampleProject()
+        Unit_System = 0 : Unit_Time = "Flight hours" : Unit_CrackSize = "inches" : Unit_Stress = "ksi" : Unit_Kc = "ksi*(in)^1/2"
+        Ndata_cgc = 9 : Cgc_time = {0, 5000, 10000, 15000, 20000, 25000, 30000, 35000, 40000} : Cgc_size = {0.001, 0.002, 0.004, 0.008, 0.016, 0.05, 0.15, 0.5, 2.5}
+        Ndata_EIFS = 5 : EIF_size = {0.0005, 0.001, 0.002, 0.004, 0.008} : EIF_CDF = {0.1, 0.5, 0.9, 0.999, 0.999999999}
+        Ndata_STR = 6 : STR_x = {10, 20, 30, 40, 50, 60} : STR_y = {1, 0.1, 0.001, 0.00001, 0.0000001, 0.000000001}
+        Ndata_RST = 5 : RST_x = {0.01, 0.1, 0.5, 1, 2} : RST_y = {60, 50, 35, 20, 10}
+        Ndata_POD = 0 : POD_x = {0.0} : POD_y = {0.0}
+        Ndata_Beta = 0 : Beta_x = {0.0} : Beta_y = {0.0}
+        Ndata_INSP = 1 : INSP_T = {20000}
+        NT_STEP0 = 0 : NT_MAX0 = 40000 : POD_TYPE0 = 0 : MU0 = Math.Log(0.1) : SIGMA0 = 0.5 : POI0 = 1
+        KC_VARY0 = 0 : FY0 = 0 : KC_AVG0 = 0 : KC_STD0 = 0 : DKC0 = 1 : KCMAX0 = 0
+        GUMBEL_MAX_STR0 = 0 : GUMBEL_A0 = 0 : GUMBEL_B0 = 0
+        NF0 = 0 : cNFT0 = {0} : cNFS0 = {0} : FTIME0 = 0 : COV_C0 = 0 : COV_P0 = 0 : CL0 = 0
+        Npoints = 0 : Analysis_points = {0.0} : SFPoF = {0.0}
+        ProjectNotesLines = -1 : CGC_notesLines = -1 : EIF_notesLines = -1 : STR_notesLines = -1
+        RST_notesLines = -1 : POD_notesLines = -1 : Beta_notesLines = -1
+        ProjectNotes = {""} : CGC_notes = {""} : EIF_notes = {""} : STR_notes = {""} : RST_notes = {""} : POD_notes = {""} : Beta_notes = {""}
+    End Sub
 
     ''' <summary>Lets queued answers and messages be handled while no modal loop runs.</summary>
     Public Sub Pump(Optional ms As Integer = 300)
