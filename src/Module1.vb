@@ -215,6 +215,22 @@ Module Module1
         erf = 1.0 - result
     End Function
 
+    ''' <summary>
+    ''' Fills the POD table with the lognormal POD(a) = 0.5*(1 + erf((ln a - MU0)/(SIGMA0*sqrt(2)))):
+    ''' (0, 0), then 31 sizes evenly spaced in ln a from MU0 - 3*SIGMA0 to MU0 + 3*SIGMA0, where POD
+    ''' goes from 0.00135 to 0.99865.
+    ''' </summary>
+    Public Sub Lognormal_POD_table()
+        Ndata_POD = 32
+        ReDim POD_x(Ndata_POD - 1)
+        ReDim POD_y(Ndata_POD - 1)
+        For i = 1 To Ndata_POD - 1
+            Dim z As Double = -3 + 6 * (i - 1) / (Ndata_POD - 2) ' (ln a - MU0)/SIGMA0
+            POD_x(i) = Math.Exp(MU0 + z * SIGMA0)
+            POD_y(i) = 0.5 * (1 + erf(z / Math.Sqrt(2)))
+        Next
+    End Sub
+
     Public Sub RunAnalysis_Enable()
         If Ndata_cgc > 1 Then
             Flag_CGC = True
