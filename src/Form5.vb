@@ -21,4 +21,10 @@ Public Class Form5
         Update_Plot_Axes()
         DialogResult = DialogResult.OK
     End Sub
+
+    ' Mono keeps the last DialogResult for the next showing, where closing the window would then
+    ' answer OK: each showing gets a new default instance instead.
+    Private Sub Form5_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        Dispose()
+    End Sub
 End Class

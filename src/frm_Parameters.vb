@@ -17,7 +17,7 @@ Public Class frm_Parameters
         For i = 0 To MaxInspections - 1
             ComboBox1.Items.Add(CStr(i + 1))
             Dim x = (i Mod 3) * 104, y = (i \ 3) * 25
-            InspectionLabels(i) = New Label With {.Text = (i + 1) & ".", .Location = New Point(x, y + 3), .Size = New Size(28, 20), .TextAlign = ContentAlignment.TopRight}
+            InspectionLabels(i) = New Label With {.Text = (i + 1) & ".", .Location = New Point(x, y + 3), .Size = New Size(26, 20), .TextAlign = ContentAlignment.TopRight}
             InspectionTimes(i) = New TextBox With {.Name = "InspectionTime" & (i + 1), .Location = New Point(x + 30, y), .Size = New Size(70, 20)}
             InspectionPanel.Controls.Add(InspectionLabels(i))
             InspectionPanel.Controls.Add(InspectionTimes(i))
@@ -167,7 +167,7 @@ Public Class frm_Parameters
     Private Shared Function Stored() As String
         Return String.Join(" ", New Object() {NT_STEP0, NT_MAX0, POI0, POD_TYPE0, Exact(MU0), Exact(SIGMA0), Exact(FY0), KC_VARY0,
                                              Exact(KC_AVG0), Exact(KC_STD0), Exact(DKC0), Exact(KCMAX0), Ndata_INSP}) &
-               String.Concat(INSP_T.Take(Ndata_INSP).Select(Function(t) " " & Exact(t)))
+               String.Concat(If(INSP_T, {}).Take(Ndata_INSP).Select(Function(t) " " & Exact(t)))
     End Function
 
     Private Sub frm_Parameters_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed

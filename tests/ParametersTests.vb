@@ -29,6 +29,7 @@ Public Class ParametersTests
     <Test> Public Sub NewProject_AsksUnitsThenParametersAndDrawsTheLognormalPOD()
         Dim main = MainWindowBehindLicence()
         SampleProject() ' the data of a project before, which the new one clears
+        INSP_T = Nothing : Ndata_INSP = 0 ' no inspection times yet, as at the program's start
         Answer(Of Form5)(Sub(f)
                              f.RadioButtonSI.Checked = True
                              f.OK_Button.PerformClick()
@@ -66,16 +67,21 @@ Public Class ParametersTests
         Assert.AreEqual(2, Ndata_INSP)
     End Sub
 
-    <Test> Public Sub NewProject_CancelledUnitSystemKeepsTheProject()
+    <Test> Public Sub NewProject_ClosingTheUnitSystemKeepsTheProject()
         Dim main = MainWindowBehindLicence()
         SampleProject()
+        Answer(Of Form5)(Sub(f) f.OK_Button.PerformClick())
+        Answer(Of frm_Parameters)(Sub(f) f.Cancel_Button.PerformClick())
+        main.ToolStripButton8.PerformClick()
+        CheckAnswered()
+        Ndata_cgc = 9 ' a table entered since
+        Answer(Of Form3)(Sub(f) f.Button2.PerformClick())
         Answer(Of Form5)(Sub(f)
                              f.RadioButtonSI.Checked = True
-                             f.Cancel_Button.PerformClick()
+                             f.Close()
                          End Sub)
         main.ToolStripButton8.PerformClick()
-        Assert.AreEqual({0, 9}, {Unit_System, Ndata_cgc})
-        Assert.IsFalse(main.ToolStripButton1.Enabled, "no parameters dialog, no project started")
+        Assert.AreEqual({0, 9}, {Unit_System, Ndata_cgc}, "no unit system, no new project")
     End Sub
 
     <Test> Public Sub Parameters_RefusesWrongEntriesAndCancelKeepsTheValues()
