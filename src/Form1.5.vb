@@ -398,8 +398,8 @@ Partial Public Class Form1
         ' drop this program's references to the Excel objects.
         AppActivate(ExcelApp.Caption)
         Application.DoEvents()
-        System.Runtime.InteropServices.Marshal.FinalReleaseComObject(ExcelApp)
-        System.Runtime.InteropServices.Marshal.FinalReleaseComObject(ExWrkBk)
+        If System.Runtime.InteropServices.Marshal.IsComObject(ExcelApp) Then System.Runtime.InteropServices.Marshal.FinalReleaseComObject(ExcelApp)
+        If System.Runtime.InteropServices.Marshal.IsComObject(ExWrkBk) Then System.Runtime.InteropServices.Marshal.FinalReleaseComObject(ExWrkBk)
 
         ExcelApp = Nothing
         ExWrkBk = Nothing

@@ -1687,8 +1687,8 @@ L0:
 
         ' Releasing the COM references and collecting afterwards lets the runtime callable
         ' wrappers go. Excel itself stays open because it is visible.
-        System.Runtime.InteropServices.Marshal.FinalReleaseComObject(xlApp)
-        System.Runtime.InteropServices.Marshal.FinalReleaseComObject(workbk)
+        If System.Runtime.InteropServices.Marshal.IsComObject(xlApp) Then System.Runtime.InteropServices.Marshal.FinalReleaseComObject(xlApp)
+        If System.Runtime.InteropServices.Marshal.IsComObject(workbk) Then System.Runtime.InteropServices.Marshal.FinalReleaseComObject(workbk)
         xlApp = Nothing
         workbk = Nothing
         GC.Collect()
