@@ -236,6 +236,7 @@ Partial Class Form1
         Me.Chart1.Series.Add(Series1)
         Me.Chart1.Name = "Chart1"
         Me.Chart1.Size = New System.Drawing.Size(300, 200)
+        Me.Chart1.Visible = False
         Me.Chart1.TabIndex = 1
         '
         'Chart2
@@ -245,6 +246,7 @@ Partial Class Form1
         Me.Chart2.Series.Add(Series2)
         Me.Chart2.Name = "Chart2"
         Me.Chart2.Size = New System.Drawing.Size(300, 200)
+        Me.Chart2.Visible = False
         Me.Chart2.TabIndex = 2
         '
         'Chart3
@@ -255,6 +257,7 @@ Partial Class Form1
         Me.Chart3.Series.Add(Series3)
         Me.Chart3.Name = "Chart3"
         Me.Chart3.Size = New System.Drawing.Size(300, 200)
+        Me.Chart3.Visible = False
         Me.Chart3.TabIndex = 3
         '
         'Chart4
@@ -264,6 +267,7 @@ Partial Class Form1
         Me.Chart4.Series.Add(Series4)
         Me.Chart4.Name = "Chart4"
         Me.Chart4.Size = New System.Drawing.Size(300, 200)
+        Me.Chart4.Visible = False
         Me.Chart4.TabIndex = 4
         '
         'Chart5
@@ -273,6 +277,7 @@ Partial Class Form1
         Me.Chart5.Series.Add(Series5)
         Me.Chart5.Name = "Chart5"
         Me.Chart5.Size = New System.Drawing.Size(300, 200)
+        Me.Chart5.Visible = False
         Me.Chart5.TabIndex = 5
         '
         'Chart6
@@ -282,6 +287,7 @@ Partial Class Form1
         Me.Chart6.Series.Add(Series6)
         Me.Chart6.Name = "Chart6"
         Me.Chart6.Size = New System.Drawing.Size(300, 200)
+        Me.Chart6.Visible = False
         Me.Chart6.TabIndex = 6
         '
         'Chart_RiskCurve
@@ -292,6 +298,7 @@ Partial Class Form1
         Me.Chart_RiskCurve.Series.Add(Series_RiskCurve)
         Me.Chart_RiskCurve.Name = "Chart_RiskCurve"
         Me.Chart_RiskCurve.Size = New System.Drawing.Size(300, 200)
+        Me.Chart_RiskCurve.Visible = False
         Me.Chart_RiskCurve.TabIndex = 7
         '
         'ContextMenuStrip1

@@ -144,6 +144,7 @@ Public Module UI
     ''' <summary>A new default instance of the main window, as the start creates it.</summary>
     Public Function NewMainWindow() As Form1
         Messages.Clear()
+        poll.Start()
         MyProject.Forms.Form1 = Nothing
         MyProject.Forms.Form3 = Nothing
         Return MyProject.Forms.Form1
