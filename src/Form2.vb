@@ -289,7 +289,9 @@ Public Class Form2
             Clear_Risk_Curve()
         End If
         ' Disposing raises Form2_Disposed, which calls RunAnalysis_Enable. Any step that must
-        ' finish before that belongs above this line.
+        ' finish before that belongs above this line. Closing first ends the dialog, which gives
+        ' the main window back (on Mono a dialog only disposed leaves it disabled).
+        Me.Close()
         Me.Dispose()
 
         Exit Sub
