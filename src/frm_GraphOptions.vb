@@ -189,7 +189,7 @@ Public Class frm_GraphOptions
             End If
 
             'check that values less than zero are not registered; if correct, try to set chart; {Refer error messages}
-            If Chart3Xmin < 0 Or Chart3Ymin < 0 Or Chart3Xmax < 0 Or Chart1Ymax < 0 Then
+            If Chart3Xmin < 0 Or Chart3Ymin < 0 Or Chart3Xmax < 0 Or Chart3Ymax < 0 Then
                 IsError = True
                 MessageBox("An error was found. Maximum and Minimum values cannot be less than 0.")
                 Exit Sub
