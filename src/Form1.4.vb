@@ -199,7 +199,7 @@ Partial Public Class Form1
                 Chart4Xmax = RST_x(Ndata_RST - 1)
             End If
             If Chart4Ymax = 0 Then
-                Chart4Ymax = RST_y(1)
+                Chart4Ymax = RST_y(Ndata_RST - 1)
             End If
 
             Chart5Xmin = reader_s.ReadLine
