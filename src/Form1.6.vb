@@ -92,8 +92,9 @@ errorhandler:
         SaveSetting(My.Application.Info.Title, ThisKey, "RecentFile" & 1, CStr(OpenFileName))
     End Sub
     Public Sub UpdateFileMenu(ByRef Filename As Object)
-        ' Membership is tested against ListBox1, not the stored settings, so the list box must
-        ' already hold the current list.
+        ' Membership is tested against ListBox1, not the stored settings, so the list box is
+        ' filled with the current list first (a new window starts with it empty).
+        GetRecentFiles()
         If Not OnRecentFilesList(Filename) Then
             WriteRecentFiles(Filename)
         Else
@@ -110,6 +111,7 @@ errorhandler:
         End If
         ' Get current RECENTFILES list.
         Dim RecentFilesArray As Object = GetAllSettings(My.Application.Info.Title, ThisKey)
+        ListBox1.Items.Clear()
 
         ' UBound of dimension 1 is the entry count minus one, so 0 to 7 covers one to eight
         ' entries. Any other count adds nothing. If there are no settings, UBound raises an error
@@ -307,6 +309,7 @@ finished:
         ListBox1.Visible = False
         If JustStarted = False Then
             Form3.ShowDialog()
+            If CancelCommand Then Return
         End If
 
         OpenFile(Path)
