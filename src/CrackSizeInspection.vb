@@ -1,11 +1,14 @@
 ''' <summary>
 ''' The inspection findings the project carries for the analysis engine: NF0 rows of two whole
 ''' numbers (cNFT0, cNFS0), then FTIME0, COV_C0, COV_P0 and CL0. OK stores them, Cancel leaves
-''' them as they were; either way the form is disposed so the next opening shows the stored values.
+''' them as they were. The form is closed, not disposed (on Mono, disposing a modal form leaves its
+''' owner disabled), so each showing refills it from the stored values.
 ''' </summary>
 Public Class CrackSizeInspection
 
-    Private Sub CrackSizeInspection_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub CrackSizeInspection_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+        If Not Visible Then Exit Sub
+        DataGridView1.Rows.Clear()
         For i As Integer = 0 To NF0 - 1
             DataGridView1.Rows.Add(cNFT0(i), cNFS0(i))
         Next
@@ -42,7 +45,7 @@ Public Class CrackSizeInspection
         COV_C0 = values(1)
         COV_P0 = values(2)
         CL0 = values(3)
-        Me.Dispose()
+        Me.Close()
         Exit Sub
 L1:
         IsError = True
@@ -50,6 +53,6 @@ L1:
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 End Class
