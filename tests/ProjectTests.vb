@@ -5,6 +5,9 @@ Public Class ProjectTests
     Private Const Refused = "An Error was found, non-existent Or incomplete project."
 
     <TearDown> Public Sub Finish()
+        For Each f In IO.Directory.GetFiles(IO.Path.GetTempPath(), "frin-*")
+            IO.File.Delete(f)
+        Next
         CheckAnswered()
     End Sub
 
@@ -24,7 +27,7 @@ Public Class ProjectTests
 
     ''' <summary>Saves through ToolStripButton4 (enabled, as after a run) to a new .frin file.</summary>
     Private Shared Function Save(main As Form1) As String
-        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".frin")
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "frin-" & Guid.NewGuid().ToString("N") & ".frin")
         main.ToolStripButton4.Enabled = True
         AnswerFile(path)
         main.ToolStripButton4.PerformClick()
@@ -91,7 +94,7 @@ Public Class ProjectTests
         Assert.AreEqual(4, main.Chart_RiskCurve.Series(0).Points.Count)
     End Sub
 
-    <Test> Public Sub Open_RefusesATruncatedOrForeignFileNotABetaProject()
+    <Test> Public Sub Open_RefusesTruncatedOrForeignFilesButOpensABetaProject()
         Sample()
         KC_VARY0 = 1 : Ndata_RST = 1 : RST_x = {0.1} : RST_y = {0.1} : Chart4Xmax = 0 : Chart4Ymax = 0
         Dim main = MainWindowBehindLicence()
@@ -137,6 +140,7 @@ Public Class ProjectTests
                                            f.Button1.PerformClick()
                                        End Sub)
         main.ToolStripButton3.PerformClick()
+        Assert.IsTrue(main.Enabled, "the main window is usable again")
         Dim path = Save(main)
         SampleProject()
         Open(main, path)
@@ -167,6 +171,13 @@ Public Class ProjectTests
                                            f.Button2.PerformClick()
                                        End Sub)
         main.ToolStripButton3.PerformClick()
+        Dim shown As String = Nothing
+        Answer(Of CrackSizeInspection)(Sub(f)
+                                           shown = f.DataGridView1.Rows(0).Cells(0).Value & " " & f.TextBox2.Text
+                                           f.Button2.PerformClick()
+                                       End Sub)
+        main.ToolStripButton3.PerformClick()
+        Assert.AreEqual("3 0.1", shown, "the next showing has the stored values")
         Assert.AreEqual(Enumerable.Repeat("An error was found in row no. 1, whole numbers are needed.", 3).Concat({"An error was found in CL0, a number is needed."}), Messages)
         Assert.AreEqual({2, 3, 1}, {NF0, cNFT0(0), cNFS0(0)})
         Assert.AreEqual({0.1, 0.95}, {COV_C0, CL0})
