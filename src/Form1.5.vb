@@ -61,8 +61,7 @@ Partial Public Class Form1
             If CancelCommand Then Exit Sub
         End If
 
-        ' Cancelling the unit system stops the new project and leaves the current one as it is.
-        If Form5.ShowDialog() <> DialogResult.OK Then Exit Sub
+        Form5.ShowDialog()
 
         Flag_CGC = False
         Flag_EIF = False
@@ -143,14 +142,8 @@ Partial Public Class Form1
         Ndata_STR = 0
         Ndata_RST = 0
         Ndata_Beta = 0
-        Ndata_POD = 0
         ' Chart5 is cleared below, so the parameters dialog draws a lognormal POD again.
         LognormParamChanged = True
-        ' The previous project's risk curve goes with it.
-        Npoints = 0
-        Clear_Risk_Curve()
-        ' A project is started now: a new project or a recent file offers to save it first.
-        JustStarted = False
 
         Flag_CGC = False
         Flag_EIF = False

@@ -24,7 +24,6 @@ Partial Class Form5
         Me.RadioButtonUS = New System.Windows.Forms.RadioButton()
         Me.RadioButtonSI = New System.Windows.Forms.RadioButton()
         Me.OK_Button = New System.Windows.Forms.Button()
-        Me.Cancel_Button = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
         'Label1
@@ -48,37 +47,27 @@ Partial Class Form5
         Me.RadioButtonSI.Name = "RadioButtonSI"
         Me.RadioButtonSI.Size = New System.Drawing.Size(408, 22)
         Me.RadioButtonSI.TabIndex = 1
-        Me.RadioButtonSI.Text = "SI: crack size in mm, stress in MPa, Kc in MPa*(mm)^1/2"
+        Me.RadioButtonSI.Text = "SI: crack size in mm, stress in MPa, Kc in MPa*(m)^1/2"
         '
         'OK_Button
         '
-        Me.OK_Button.Location = New System.Drawing.Point(256, 104)
+        Me.OK_Button.Location = New System.Drawing.Point(352, 104)
         Me.OK_Button.Name = "OK_Button"
         Me.OK_Button.Size = New System.Drawing.Size(80, 28)
         Me.OK_Button.TabIndex = 2
         Me.OK_Button.Text = "OK"
-        '
-        'Cancel_Button
-        '
-        Me.Cancel_Button.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.Cancel_Button.Location = New System.Drawing.Point(352, 104)
-        Me.Cancel_Button.Name = "Cancel_Button"
-        Me.Cancel_Button.Size = New System.Drawing.Size(80, 28)
-        Me.Cancel_Button.TabIndex = 3
-        Me.Cancel_Button.Text = "Cancel"
         '
         'Form5
         '
         Me.AcceptButton = Me.OK_Button
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.CancelButton = Me.Cancel_Button
         Me.ClientSize = New System.Drawing.Size(444, 144)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.RadioButtonUS)
         Me.Controls.Add(Me.RadioButtonSI)
         Me.Controls.Add(Me.OK_Button)
-        Me.Controls.Add(Me.Cancel_Button)
+        Me.ControlBox = False
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.MinimizeBox = False
@@ -93,5 +82,4 @@ Partial Class Form5
     Friend WithEvents RadioButtonUS As System.Windows.Forms.RadioButton
     Friend WithEvents RadioButtonSI As System.Windows.Forms.RadioButton
     Friend WithEvents OK_Button As System.Windows.Forms.Button
-    Friend WithEvents Cancel_Button As System.Windows.Forms.Button
 End Class

@@ -1,7 +1,6 @@
 ''' <summary>
 ''' The unit system of a new project (ToolStripButton8). OK sets Unit_System (0 US, 1 SI) and the
-''' Unit_* strings that the axes, exports and files show, and renames the axes; Cancel (or closing)
-''' changes nothing and returns DialogResult.Cancel, which stops the new project.
+''' Unit_* strings that the axes, exports and files show, and renames the axes.
 ''' </summary>
 Public Class Form5
 
@@ -13,18 +12,11 @@ Public Class Form5
     Private Sub OK_Button_Click(sender As Object, e As EventArgs) Handles OK_Button.Click
         Unit_Time = "Flight hours"
         If RadioButtonSI.Checked Then
-            ' Kc is in the crack size's unit, as the engine takes Kc/(beta*sqrt(pi*a)) with a as given.
-            Unit_System = 1 : Unit_CrackSize = "mm" : Unit_Stress = "MPa" : Unit_Kc = "MPa*(mm)^1/2"
+            Unit_System = 1 : Unit_CrackSize = "mm" : Unit_Stress = "MPa" : Unit_Kc = "MPa*(m)^1/2"
         Else
             Unit_System = 0 : Unit_CrackSize = "inches" : Unit_Stress = "ksi" : Unit_Kc = "ksi*(in)^1/2"
         End If
         Update_Plot_Axes()
-        DialogResult = DialogResult.OK
-    End Sub
-
-    ' Mono keeps the last DialogResult for the next showing, where closing the window would then
-    ' answer OK: each showing gets a new default instance instead.
-    Private Sub Form5_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
-        Dispose()
+        Me.Close()
     End Sub
 End Class

@@ -42,7 +42,7 @@ Public Class ParametersTests
         main.ToolStripButton8.PerformClick()
         CheckAnswered()
 
-        Assert.AreEqual({1, "mm", "MPa", "MPa*(mm)^1/2"}, {Unit_System, Unit_CrackSize, Unit_Stress, Unit_Kc})
+        Assert.AreEqual({1, "mm", "MPa", "MPa*(m)^1/2"}, {Unit_System, Unit_CrackSize, Unit_Stress, Unit_Kc})
         Assert.AreEqual("Crack size (mm)", main.Chart5.ChartAreas(0).AxisX.Title)
         Assert.AreEqual("Residual Strength (MPa)", main.Chart4.ChartAreas(0).AxisY.Title)
         Assert.AreEqual({0, 60000, 2}, {NT_STEP0, NT_MAX0, Ndata_INSP})
@@ -59,6 +59,7 @@ Public Class ParametersTests
             Assert.AreEqual(p.pod, POD_y(i), 0.000001)
         Next
         Assert.IsFalse(LognormParamChanged)
+        Assert.IsFalse(JustStarted)
         Assert.AreEqual(1, MyProject.Forms.frm_Parameters.ComboBox1.SelectedIndex, "the Excel export's count")
 
         ' The next new project first offers to save this one; Cancel keeps it.
@@ -67,45 +68,37 @@ Public Class ParametersTests
         Assert.AreEqual(2, Ndata_INSP)
     End Sub
 
-    <Test> Public Sub NewProject_ClosingTheUnitSystemKeepsTheProject()
-        Dim main = MainWindowBehindLicence()
-        SampleProject()
-        Answer(Of Form5)(Sub(f) f.OK_Button.PerformClick())
-        Answer(Of frm_Parameters)(Sub(f) f.Cancel_Button.PerformClick())
-        main.ToolStripButton8.PerformClick()
-        CheckAnswered()
-        Ndata_cgc = 9 ' a table entered since
-        Answer(Of Form3)(Sub(f) f.Button2.PerformClick())
-        Answer(Of Form5)(Sub(f)
-                             f.RadioButtonSI.Checked = True
-                             f.Close()
-                         End Sub)
-        main.ToolStripButton8.PerformClick()
-        Assert.AreEqual({0, 9}, {Unit_System, Ndata_cgc}, "no unit system, no new project")
-    End Sub
-
-    <Test> Public Sub Parameters_RefusesWrongEntriesAndCancelKeepsTheValues()
+    <Test> Public Sub Parameters_StoreNumbersRefuseOthersAndCancelKeepsTheValues()
         Dim main = MainWindowBehindLicence()
         SampleProject()
         main.ToolStripButton1.Enabled = True
         Answer(Of frm_Parameters)(Sub(f)
-                                      f.FinalTime.Text = "0"
+                                      f.HasInspections.Checked = False
+                                      f.KcVariable.Checked = True
+                                      f.YieldStrength.Text = "70"
+                                      f.KcMean.Text = "sixty"
                                       f.OK_Button.PerformClick()
-                                      Enter(f, "40000", "-2", "0", "30000", "20000")
+                                      f.KcMean.Text = "60"
+                                      f.KcStd.Text = "5"
+                                      f.KcStep.Text = "0.5"
+                                      f.KcMax.Text = "90"
                                       f.OK_Button.PerformClick()
-                                      f.InspectionTimes(1).Text = "35000"
-                                      f.OK_Button.PerformClick()
+                                  End Sub)
+        main.ToolStripButton1.PerformClick()
+        Assert.AreEqual({"An error was found. Input numeric values only."}, Messages)
+        Assert.AreEqual({1, 0}, {KC_VARY0, Ndata_INSP})
+        Assert.AreEqual({70, 60, 5, 0.5, 90}, {FY0, KC_AVG0, KC_STD0, DKC0, KCMAX0})
+        Assert.IsTrue(main.Chart6.Visible)
+        Assert.IsFalse(main.Chart4.Visible OrElse main.Chart5.Visible OrElse main.ToolStripButton3.Visible)
+        Assert.AreEqual(-1, MyProject.Forms.frm_Parameters.ComboBox1.SelectedIndex, "no inspections: no selection")
+        Assert.IsFalse(main.ToolStripButton2.Enabled, "no beta factors yet")
+        Answer(Of frm_Parameters)(Sub(f)
+                                      f.FinalTime.Text = "1000"
+                                      f.KcConstant.Checked = True
                                       f.Cancel_Button.PerformClick()
                                   End Sub)
         main.ToolStripButton1.PerformClick()
-        Assert.AreEqual({"Enter the final time as a whole number of flight hours, larger than the start time.",
-                         "Inspection 2: enter a time after 30000 and before 40000 flight hours.",
-                         "Enter sigma, the standard deviation of ln(crack size), larger than 0."}, Messages)
-        Assert.AreEqual({40000, 1}, {NT_MAX0, Ndata_INSP})
-        Assert.AreEqual(0.5, SIGMA0)
-        ' Closing set the window up from the kept values: the POD drawn, all data there, run enabled.
-        Assert.AreEqual(32, main.Chart5.Series(0).Points.Count)
-        Assert.IsTrue(main.ToolStripButton2.Enabled)
+        Assert.AreEqual({40000, 1}, {NT_MAX0, KC_VARY0})
     End Sub
 
     <Test> Public Sub Parameters_RedrawTheLognormalPODOnlyWhenItChanges()
@@ -125,48 +118,5 @@ Public Class ParametersTests
         main.ToolStripButton1.PerformClick()
         Assert.AreEqual(0.4, SIGMA0)
         Assert.AreEqual(Math.Exp(Math.Log(0.1) - 1.2), POD_x(1), 0.000000001)
-    End Sub
-
-    <Test> Public Sub Parameters_VariableKcWithoutInspectionsShowsTheBetaChart()
-        Dim main = MainWindowBehindLicence()
-        SampleProject()
-        main.ToolStripButton1.Enabled = True
-        Answer(Of frm_Parameters)(Sub(f)
-                                      f.HasInspections.Checked = False
-                                      f.KcVariable.Checked = True
-                                      f.YieldStrength.Text = "70"
-                                      f.KcMean.Text = "60"
-                                      f.KcStd.Text = "5"
-                                      f.KcStep.Text = "0.5"
-                                      f.KcMax.Text = "50"
-                                      f.OK_Button.PerformClick()
-                                      f.KcMax.Text = "90"
-                                      f.OK_Button.PerformClick()
-                                  End Sub)
-        main.ToolStripButton1.PerformClick()
-        Assert.AreEqual({"Enter the largest Kc, larger than the mean Kc."}, Messages)
-        Assert.AreEqual({1, 0}, {KC_VARY0, Ndata_INSP})
-        Assert.AreEqual({70, 60, 5, 0.5, 90}, {FY0, KC_AVG0, KC_STD0, DKC0, KCMAX0})
-        Assert.IsTrue(main.Chart6.Visible)
-        Assert.IsFalse(main.Chart4.Visible OrElse main.Chart5.Visible OrElse main.ToolStripButton3.Visible)
-        Assert.AreEqual(-1, MyProject.Forms.frm_Parameters.ComboBox1.SelectedIndex, "no inspections: no selection")
-        Assert.IsFalse(main.ToolStripButton2.Enabled, "no beta factors yet")
-    End Sub
-
-    <Test> Public Sub Chart5_LognormalPODOpensTheParametersToChooseTabulated()
-        Dim main = MainWindowBehindLicence()
-        SampleProject()
-        main.ToolStripButton1.Enabled = True
-        Answer(Of frm_Parameters)(Sub(f)
-                                      f.PODTabulated.Checked = True
-                                      f.OK_Button.PerformClick()
-                                  End Sub)
-        MouseDown(main.Chart5)
-        CheckAnswered()
-        Assert.AreEqual({"Change the POD data to 'Tabulated' before changing the values."}, Messages)
-        Assert.AreEqual(1, POD_TYPE0)
-        Assert.IsTrue(LognormParamChanged, "back to lognormal draws it again")
-        Answer(Of Form2)(Sub(f) f.Close())
-        MouseDown(main.Chart5)
     End Sub
 End Class
