@@ -109,25 +109,28 @@ Public Class ProjectTests
         Assert.AreEqual({Refused, Refused}, Messages.Where(Function(m) m = Refused))
     End Sub
 
-    <Test> Public Sub RecentFiles_ListEachProjectOnceAndOpenOnClick()
+    <Test> Public Sub RecentFiles_ListEachProjectOnceNewestFirstAndOpenOnClick()
         Try
             DeleteSetting("FracRisk", Form1.ThisKey)
         Catch ex As Exception
         End Try
         Sample()
         Dim main = MainWindowBehindLicence()
-        Dim a = Save(main), b = Save(main)
-        Open(main, b)
+        Dim a = Save(main), b = Save(main), c = Save(main)
         main = MainWindowBehindLicence()
-        Open(main, b)
-        CollectionAssert.AreEquivalent({a, b}, Recent(main))
+        Open(main, c)
+        Assert.AreEqual({c, b, a}, Recent(main))
         Answer(Of Form3)(Sub(f) f.Button3.PerformClick())
-        ClickRecent(main, a)
-        Assert.AreEqual(b, Project_Name, "Cancel keeps the current project")
+        ClickRecent(main, b)
+        Assert.AreEqual(c, Project_Name, "Cancel keeps the current project")
+        Answer(Of Form3)(Sub(f) f.Button2.PerformClick())
+        ClickRecent(main, b)
+        Assert.AreEqual(b, Project_Name)
+        Assert.AreEqual({b, c, a}, Recent(main))
         Answer(Of Form3)(Sub(f) f.Button2.PerformClick())
         ClickRecent(main, a)
         Assert.AreEqual(a, Project_Name)
-        CollectionAssert.AreEquivalent({a, b}, Recent(main))
+        Assert.AreEqual({a, b, c}, Recent(main))
     End Sub
 
     <Test> Public Sub Findings_AreKeptSavedAndOpenedAgain()
