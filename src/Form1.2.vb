@@ -85,17 +85,20 @@ Partial Public Class Form1
 
         MessageBox0("FracRisk is running, have patience ......", 0, False)
 
+        IsError = False
         Calculate()
         MyMessageBox.Dispose()
-        MessageBox("Analysis completed")
+        If Not IsError Then MessageBox("Analysis completed")
 
-        Plot_risk_curve()
+        If Not IsError Then Plot_risk_curve()
         ' The sentinel is cleared here as well because the error path in Calculate jumps to L0
         ' past its own reset.
         If Ndata_INSP = 12345 Then
             Ndata_INSP = 0
             ReDim INSP_T(0 To Ndata_INSP)
         End If
+        ' A failed run has shown its message in Calculate; nothing is plotted or enabled.
+        If IsError Then Exit Sub
         Chart_RiskCurve.Visible = True
         ' Saving becomes possible only after a run has passed through here.
         ProjectToSave = True
@@ -124,6 +127,7 @@ Partial Public Class Form1
         Application.DoEvents()
         Exit Sub
 L0:
+        If fs IsNot Nothing Then fs.Close()
         MyCount = MyCount0
     End Sub
 
@@ -263,7 +267,7 @@ L0:
 
         Exit Sub
 ' On error IsError is set and the progress form is closed, and the call returns normally to
-' Run_Analysis.
+' Run_Analysis, which then stops.
 L0:
         IsError = True
         MessageBox("Error in running the analysis, check your input data.")

@@ -195,10 +195,12 @@ Partial Public Class Form1
             Chart4Xmax = reader_s.ReadLine
             Chart4Ymin = reader_s.ReadLine
             Chart4Ymax = reader_s.ReadLine
-            If Chart4Xmax = 0 Then
+            ' A beta factor project (KC_VARY0 not 0) may have no residual strength points; its
+            ' stored Chart4 limits then stay as they are.
+            If Chart4Xmax = 0 And (Ndata_RST > 0 Or KC_VARY0 = 0) Then
                 Chart4Xmax = RST_x(Ndata_RST - 1)
             End If
-            If Chart4Ymax = 0 Then
+            If Chart4Ymax = 0 And (Ndata_RST > 0 Or KC_VARY0 = 0) Then
                 Chart4Ymax = RST_y(Ndata_RST - 1)
             End If
 
@@ -307,10 +309,10 @@ Partial Public Class Form1
             Chart4Xmax = reader_s.ReadLine
             Chart4Ymin = reader_s.ReadLine
             Chart4Ymax = reader_s.ReadLine
-            If Chart4Xmax = 0 Then
+            If Chart4Xmax = 0 And (Ndata_RST > 0 Or KC_VARY0 = 0) Then
                 Chart4Xmax = RST_x(Ndata_RST - 1)
             End If
-            If Chart4Ymax = 0 Then
+            If Chart4Ymax = 0 And (Ndata_RST > 0 Or KC_VARY0 = 0) Then
                 Chart4Ymax = RST_y(Ndata_RST - 1)
             End If
 
@@ -637,10 +639,12 @@ Partial Public Class Form1
             End If
             JustStarted = False
         End If
+        If reader_s IsNot Nothing Then reader_s.Close()
 
         Exit Sub
 ' IsError is set here so other code can tell that the load failed.
 ereur:
+        If reader_s IsNot Nothing Then reader_s.Close()
         IsError = True
         MessageBox("An Error was found, non-existent Or incomplete project.")
     End Sub

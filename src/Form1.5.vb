@@ -204,12 +204,12 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' The relative file name is resolved from the current working directory, not the program
-    ''' folder. The shell then opens it with the viewer associated with PDF files.
+    ''' The file is looked for in the program folder, whatever the working directory. The shell
+    ''' then opens it with the viewer associated with PDF files.
     ''' </summary>
     Private Sub ToolStripButton10_Click(sender As Object, e As EventArgs) Handles ToolStripButton10.Click
         'This sub works, it opens the FracRisk User Manual with helps on the program
-        Process.Start("FracRisk User Manual.pdf")
+        Process.Start(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "FracRisk User Manual.pdf"))
     End Sub
 
     Private Sub ToolStripButton11_Click(sender As Object, e As EventArgs) Handles ToolStripButton11.Click
@@ -251,7 +251,7 @@ Partial Public Class Form1
 
     Private Sub ToolStripButton12_Click(sender As Object, e As EventArgs) Handles ToolStripButton12.Click
         '--Export parameters, and outputs to Excel... 
-        Dim ExcelApp As New Excel.Application
+        Dim ExcelApp As Excel.Application
         Dim cfile As String
 
         cfile = My.Application.Info.DirectoryPath
@@ -391,10 +391,12 @@ Partial Public Class Form1
 
         ' Runs only after the data sheets exist. Excel refuses to delete the last sheet of a
         ' workbook, so the default sheets from Workbooks.Add must go after the new ones are added.
-        ' The names Sheet1 to Sheet3 must match the sheets Excel created.
+        ' A new workbook may hold fewer than the three default sheets; a name it lacks is skipped.
+        On Error Resume Next
         ExWrkBk.Sheets("Sheet1").delete()
         ExWrkBk.Sheets("Sheet2").delete()
         ExWrkBk.Sheets("Sheet3").delete()
+        On Error GoTo 0
 
         ' Brings Excel to the front and leaves it open for the user. The release calls below only
         ' drop this program's references to the Excel objects.

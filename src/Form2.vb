@@ -283,8 +283,8 @@ Public Class Form2
         End Select
 
         Update_Plot_Axes()
-        ' NeedToUPdate_Results is set only by editing a cell in the grid. Paste and Delete row
-        ' call or skip Clear_Risk_Curve on their own.
+        ' NeedToUPdate_Results is set by editing a cell in the grid or by a paste. Delete row
+        ' calls Clear_Risk_Curve on its own.
         If NeedToUPdate_Results = True Then
             Clear_Risk_Curve()
         End If
@@ -324,6 +324,7 @@ L1:
         On Error GoTo L0
         Dim s As String
         Dim i, j, Ndata, k As Integer
+        Dim OldNdata As Integer = Ndata_cgc, OldX() As Double = Cgc_time, OldY() As Double = Cgc_size
         Dim tmp As String
         OpenFileDialog1.FileName = ""
         OpenFileDialog1.Filter = "cgc|*.cgc"
@@ -341,11 +342,12 @@ L1:
         If Ndata <> Unit_System Then
             MessageBox0("The unit system in this data is not consistent with the unit system of the current project.", 0, True)
             res = 1
+            ss.Close()
             Exit Sub
         End If
         ss.ReadLine()
-        ' From this point the global count and arrays are already replaced. A read error further
-        ' down leaves them partly filled.
+        ' From this point the global count and arrays are replaced. A read error further down
+        ' puts the previous ones back at L0.
         Ndata_cgc = CType(ss.ReadLine, Integer)
         ReDim Cgc_time(Ndata_cgc - 1)
         ReDim Cgc_size(Ndata_cgc - 1)
@@ -421,8 +423,11 @@ L1:
         ' clear them, so this step must come first.
         DataGridView12.RowCount = 1
         FillOutForm()
+        ss.Close()
         Exit Sub
 L0:
+        If ss IsNot Nothing Then ss.Close()
+        Ndata_cgc = OldNdata : Cgc_time = OldX : Cgc_size = OldY
         IsError = True
         MessageBox("An error was found in reading the crack growth curve data, please check data file.")
 
@@ -433,6 +438,7 @@ L0:
         On Error GoTo L0
         Dim s As String
         Dim i, j, Ndata, k As Integer
+        Dim OldNdata As Integer = Ndata_EIFS, OldX() As Double = EIF_size, OldY() As Double = EIF_CDF
         Dim tmp As String, parts() As String
         OpenFileDialog1.FileName = ""
         OpenFileDialog1.Filter = "EIF|*.EIF"
@@ -448,6 +454,7 @@ L0:
         If Ndata <> Unit_System Then
             MessageBox0("The unit system in this data is not consistent with the unit system of the current project.", 0, True)
             res = 1
+            ss.Close()
             Exit Sub
         End If
         ss.ReadLine()
@@ -514,8 +521,11 @@ L0:
         Clear_Risk_Curve()
         DataGridView12.RowCount = 1
         FillOutForm()
+        ss.Close()
         Exit Sub
 L0:
+        If ss IsNot Nothing Then ss.Close()
+        Ndata_EIFS = OldNdata : EIF_size = OldX : EIF_CDF = OldY
         IsError = True
 
         MessageBox("An error ws foudn in reading EIFS curve data, please check data file.")
@@ -526,6 +536,7 @@ L0:
         On Error GoTo L0
         Dim s As String
         Dim i, j, Ndata, k As Integer
+        Dim OldNdata As Integer = Ndata_STR, OldX() As Double = STR_x, OldY() As Double = STR_y
         Dim tmp As String, parts() As String
         OpenFileDialog1.FileName = ""
         OpenFileDialog1.Filter = "STR|*.STR"
@@ -541,6 +552,7 @@ L0:
         If Ndata <> Unit_System Then
             MessageBox0("The unit system in this data is not consistent with the unit system of the current project.", 0, True)
             res = 1
+            ss.Close()
             Exit Sub
         End If
 
@@ -609,8 +621,11 @@ L0:
         DataGridView12.RowCount = 1
         FillOutForm()
 
+        ss.Close()
         Exit Sub
 L0:
+        If ss IsNot Nothing Then ss.Close()
+        Ndata_STR = OldNdata : STR_x = OldX : STR_y = OldY
         IsError = True
 
         MessageBox("An error was found in reading the peak stress distribution data, please check data file.")
@@ -621,6 +636,7 @@ L0:
         On Error GoTo L0
         Dim s As String
         Dim i, j, Ndata, k As Integer
+        Dim OldNdata As Integer = Ndata_RST, OldX() As Double = RST_x, OldY() As Double = RST_y
         Dim tmp As String, parts() As String
         OpenFileDialog1.FileName = ""
         OpenFileDialog1.Filter = "rst|*.rst"
@@ -636,6 +652,7 @@ L0:
         If Ndata <> Unit_System Then
             MessageBox0("The unit system in this data is not consistent with the unit system of the current project.", 0, True)
             res = 1
+            ss.Close()
             Exit Sub
         End If
         ss.ReadLine()
@@ -698,8 +715,11 @@ L0:
         DataGridView12.RowCount = 1
         FillOutForm()
 
+        ss.Close()
         Exit Sub
 L0:
+        If ss IsNot Nothing Then ss.Close()
+        Ndata_RST = OldNdata : RST_x = OldX : RST_y = OldY
         IsError = True
         MessageBox("An error was found in reading the residual strength curve data, please check data file.")
     End Sub
@@ -709,6 +729,7 @@ L0:
         On Error GoTo L0
         Dim s As String
         Dim i, j, Ndata, k As Integer
+        Dim OldNdata As Integer = Ndata_POD, OldX() As Double = POD_x, OldY() As Double = POD_y
         Dim tmp As String, parts() As String
         OpenFileDialog1.FileName = ""
         OpenFileDialog1.Filter = "POD|*.POD"
@@ -724,6 +745,7 @@ L0:
         If Ndata <> Unit_System Then
             MessageBox0("The unit system in this data is not consistent with the unit system of the current project.", 0, True)
             res = 1
+            ss.Close()
             Exit Sub
         End If
 
@@ -764,8 +786,11 @@ L0:
         Clear_Risk_Curve()
         DataGridView12.RowCount = 1
         FillOutForm()
+        ss.Close()
         Exit Sub
 L0:
+        If ss IsNot Nothing Then ss.Close()
+        Ndata_POD = OldNdata : POD_x = OldX : POD_y = OldY
         IsError = True
 
         MessageBox("An error was found in reading the POD curve data, please check data file.")
@@ -776,6 +801,7 @@ L0:
         On Error GoTo L0
         Dim s As String
         Dim i, j, Ndata, k As Integer
+        Dim OldNdata As Integer = Ndata_Beta, OldX() As Double = Beta_x, OldY() As Double = Beta_y
         Dim tmp As String, parts() As String
         OpenFileDialog1.FileName = ""
         OpenFileDialog1.Filter = "BET|*.BET"
@@ -791,6 +817,7 @@ L0:
         If Ndata <> Unit_System Then
             MessageBox0("The unit system in this data is not consistent with the unit system of the current project.", 0, True)
             res = 1
+            ss.Close()
             Exit Sub
         End If
 
@@ -855,8 +882,11 @@ L0:
         DataGridView12.RowCount = 1
 
         FillOutForm()
+        ss.Close()
         Exit Sub
 L0:
+        If ss IsNot Nothing Then ss.Close()
+        Ndata_Beta = OldNdata : Beta_x = OldX : Beta_y = OldY
         IsError = True
 
         MessageBox("An error was found in reading the Beta curve data, please check the file.")
@@ -907,8 +937,8 @@ L0:
     Private Sub Form2_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         Dim i As Integer
 
-        ' Each opening starts with the table counted as unedited. Only CellBeginEdit sets the flag
-        ' again.
+        ' Each opening starts with the table counted as unedited. CellBeginEdit and a paste set the
+        ' flag again.
         NeedToUPdate_Results = False
         FillOutForm()
 
@@ -1382,8 +1412,7 @@ L0:
 
 
     ''' <summary>
-    ''' Setting a cell's Value in code does not raise this event, so pasted data does not set the
-    ''' flag.
+    ''' Setting a cell's Value in code does not raise this event, so the paste sets the flag itself.
     ''' </summary>
     Private Sub DataGridView12_CellBeginEdit(sender As Object, e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles DataGridView12.CellBeginEdit
         NeedToUPdate_Results = True
@@ -1440,8 +1469,9 @@ L0:
 
     Private Sub PasteUnboundRecords()
         ' The whole table is cleared first, so a paste replaces the data rather than merging with
-        ' it.
+        ' it. As with an edited cell, OK then clears the risk curve.
         DataGridView12.RowCount = 1
+        NeedToUPdate_Results = True
         Try
             Dim sA() As String = Clipboard.GetText(TextDataFormat.Text).Split(New String() {vbCrLf}, StringSplitOptions.None)
             Dim rowinx As Integer = If(DataGridView12.CurrentRow IsNot Nothing, DataGridView12.CurrentRow.Index, 0)

@@ -52,5 +52,10 @@ Public Class ExcelTests
         Assert.AreEqual(CStr(MyProject.Forms.frm_Parameters.ComboBox1.SelectedIndex + 1), Cell(parameters, "B9"))
         Assert.AreEqual({"Stress (ksi)", "60"}, {Cell(book("Stress exceedance"), "A1"), Cell(book("Stress exceedance"), "A7")})
         Assert.IsFalse(Application.OpenForms.OfType(Of MyMessageBox)().Any(Function(f) f.Visible), "the waiting message is closed")
+        Dim first = Application.OpenForms.Cast(Of Form)().Last(Function(f) f.Text.EndsWith("Excel stand-in")).Text
+        main.ToolStripButton12.PerformClick()
+        Pump()
+        Dim second = Application.OpenForms.Cast(Of Form)().Last(Function(f) f.Text.EndsWith("Excel stand-in")).Text
+        Assert.AreEqual(CInt(first.Split(" "c)(0).Substring(4)) + 1, CInt(second.Split(" "c)(0).Substring(4)), "one Excel per export")
     End Sub
 End Class

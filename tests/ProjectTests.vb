@@ -101,6 +101,9 @@ Public Class ProjectTests
         Dim cut = Save(main), foreign = cut & ".txt"
         Open(main, cut)
         Assert.IsTrue(main.Chart6.Visible)
+        Ndata_RST = 0 : Chart4Xmax = 0 : Chart4Ymax = 0
+        Open(main, Save(main))
+        Assert.AreEqual(0, Ndata_RST, "a beta project with no residual strength points")
         CollectionAssert.DoesNotContain(Messages, Refused)
         IO.File.WriteAllLines(cut, IO.File.ReadAllLines(cut).Take(40))
         IO.File.WriteAllText(foreign, "not a project")

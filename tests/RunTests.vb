@@ -37,6 +37,11 @@ Public Class RunTests
         STR_y = {1, 0.3, 0.003, 0.00003, 0.0000003, 0.000000003}
         Run()
         Assert.Greater(RiskAt(40000), before, "a higher stress exceedance gives a higher risk")
+        NT_MAX0 = 0 : Chart_RiskCurveXmax = 0
+        main = Run()
+        CollectionAssert.Contains(Messages, "Error in running the analysis, check your input data.")
+        CollectionAssert.DoesNotContain(Messages, "Analysis completed")
+        Assert.IsFalse(main.ToolStripButton4.Enabled Or main.Chart_RiskCurve.Visible, "a failed run is not plotted or saved")
     End Sub
 
     <Test> Public Sub PreRunChecks_RefuseAShortEifsAndSuggestLongerCurves()

@@ -171,6 +171,7 @@ Public Class TableTests
                               End Sub)
             Assert.AreEqual(3, rows, names(k))
             Assert.AreEqual(3, Points(Charts()(k)), names(k))
+            File.AppendAllText(fn, "") ' the importer has let the file go
         Next
         Assert.AreEqual({3, 3, 3, 3, 3, 3}, {Ndata_cgc, Ndata_EIFS, Ndata_STR, Ndata_RST, Ndata_POD, Ndata_Beta})
         Assert.AreEqual({0.9, 0.9, 0.01, 20, 0.9, 1.5}, {Cgc_size(2), EIF_CDF(2), STR_y(2), RST_y(2), POD_y(2), Beta_y(2)})
@@ -180,18 +181,19 @@ Public Class TableTests
     End Sub
 
     <Test> Public Sub Import_RefusesAnotherUnitSystemAndABadFile()
-        Dim before = Cgc_time
+        Dim before = Cgc_time, si = TableFile("si.cgc", 1, "2", "0     0.1", "10     0.2", "-1"), bad = TableFile("bad.cgc", 0, "2", "0     0.1", "ten     0.2", "-1")
         Edit(main.Chart1, Sub(f)
-                              AnswerFile(TableFile("si.cgc", 1, "2", "0     0.1", "10     0.2", "-1"))
+                              AnswerFile(si)
                               f.Button2.PerformClick()
                           End Sub)
         Assert.AreEqual({"The unit system in this data is not consistent with the unit system of the current project."}, Messages)
         Assert.AreSame(before, Cgc_time)
         Edit(main.Chart1, Sub(f)
-                              AnswerFile(TableFile("bad.cgc", 0, "2", "0     0.1", "ten     0.2", "-1"))
+                              AnswerFile(bad)
                               f.Button2.PerformClick()
                           End Sub)
         Assert.AreEqual("An error was found in reading the crack growth curve data, please check data file.", Messages.Last())
+        File.AppendAllText(si, "") : File.AppendAllText(bad, "") ' both files let go
     End Sub
 
     <Test> Public Sub Save_WritesEachKindInTheLayoutItsImporterReads()
@@ -229,6 +231,12 @@ Public Class TableTests
         Assert.AreEqual({"Done"}, Messages)
         Assert.AreEqual({0, 200}, Cgc_time)
         Assert.AreEqual({0.01, 0.03}, Cgc_size)
+        Npoints = 1 : Analysis_points = {0, 20000} : SFPoF = {0.000001, 0.0001}
+        Edit(main.Chart1, Sub(f)
+                              MouseDown(f.PasteToolStripMenuItem)
+                              f.Button1.PerformClick()
+                          End Sub)
+        Assert.AreEqual({0, 0}, SFPoF, "a pasted table clears the risk curve")
     End Sub
 
     <Test> Public Sub Notes_WrittenKeptShownAgainAndSaved()
