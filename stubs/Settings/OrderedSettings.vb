@@ -1,7 +1,7 @@
 ' A stand-in for the Visual Basic run-time's GetAllSettings, compiled into the program
 ' (src/FracRiskwindows.vbproj) so that the program's unqualified calls bind to it. On Windows a
 ' section's settings come back in the order they were written; Mono's run-time returns them in no
-' fixed order, and the recent files list (Form1.6.vb) takes each file's slot from its row. This
+' fixed order, and the recent files list (Form1.RecentFiles.vb) takes each file's slot from its row. This
 ' returns the run-time's own rows, ordered by the number at the end of each key (RecentFile1,
 ' RecentFile2, ...), the order in which WriteRecentFiles creates them.
 Module OrderedSettings
