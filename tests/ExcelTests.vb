@@ -1,6 +1,6 @@
 Imports FracRisk_windows.My
 
-''' <summary>Jobs 11 and 18: a table and the project summary exported to Excel (the stand-in's window).</summary>
+''' <summary>A table and the project summary exported to Excel (the stand-in's window).</summary>
 Public Class ExcelTests
 
     <TearDown> Public Sub Finish()

@@ -1,6 +1,6 @@
 Imports FracRisk_windows.My
 
-''' <summary>Jobs 3 and 4: a new project (unit system, then parameters) and the analysis parameters.</summary>
+''' <summary>A new project (unit system, then parameters) and the analysis parameters.</summary>
 Public Class ParametersTests
 
     <TearDown> Public Sub Finish()

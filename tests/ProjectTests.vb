@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-''' <summary>Jobs 15, 16, 17 and 19: save and open projects, recent files, inspection findings.</summary>
+''' <summary>Save and open projects, recent files, inspection findings.</summary>
 Public Class ProjectTests
     Private Const Refused = "An Error was found, non-existent Or incomplete project."
 

@@ -1,6 +1,6 @@
 Imports FracRisk_windows.My
 
-''' <summary>Jobs 13 and 14: running the analysis through the engine, and the risk curve's data.</summary>
+''' <summary>Running the analysis through the engine, and the risk curve's data.</summary>
 Public Class RunTests
 
     <TearDown> Public Sub Finish()

@@ -1,4 +1,4 @@
-''' <summary>Jobs 1, 2, 20, 21 and 22: start, registration, About box, manual and exit.</summary>
+''' <summary>Start, registration, About box, manual and exit.</summary>
 Public Class StartTests
 
     <TearDown> Public Sub Finish()

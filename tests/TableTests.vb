@@ -1,10 +1,10 @@
 Imports System.IO
 Imports FracRisk_windows.My
 
-''' <summary>Jobs 5-10 and 12: data tables, peak stress, import, save, paste, notes, plotting options.</summary>
+''' <summary>Data tables, peak stress, import, save, paste, notes, plotting options.</summary>
 Public Class TableTests
     Private main As Form1
-    Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), "issue7-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), "tables-" & Guid.NewGuid().ToString("N"))
 
     <SetUp> Public Sub Start()
         main = MainWindowBehindLicence()
