@@ -225,11 +225,11 @@ void FracRiskNew_DLL(int *Analysis_Type, int *Ndata_cgc, double *Cgc_time, doubl
             P.ltab[j] = log10(p > 1e-300 ? p : 1e-300);
         }
     }
-    int nE = P.nE, ni = 0, nI = Ndata_INSP ? *Ndata_INSP : 0;
+    int nE = P.nE, ni = 0, n_given = Ndata_INSP ? *Ndata_INSP : 0;
     double T0 = NT_STEP0 ? *NT_STEP0 : 0, T1 = NT_MAX0 ? *NT_MAX0 : 0, tot = 0;
     int nsteps = T1 > T0 ? NSTEPS : 0;
-    double *ins = (nI > 0 && nI != 12345 && INSP_T) ? malloc(nI * sizeof(double)) : NULL;
-    if (ins) for (int i = 0; i < nI; i++)
+    double *ins = (n_given > 0 && n_given != 12345 && INSP_T) ? malloc(n_given * sizeof(double)) : NULL;
+    if (ins) for (int i = 0; i < n_given; i++)
         if (INSP_T[i] > T0 && INSP_T[i] < T1) ins[ni++] = INSP_T[i];
     if (ni > 1) qsort(ins, ni, sizeof(double), cmpd);
     int nu = 0; /* equal inspection times count once */
