@@ -10,7 +10,7 @@ Partial Public Class Form1
     ''' result is Str(0). For example, Exc 1e-3 and 1e-5 with Str 100 and 200 at ExcVal 1e-4 gives
     ''' 150.
     ''' </summary>
-    Public Sub InterpolateToGetExceedanceGivenStress(ByVal Ndat As Integer, _
+    Public Sub InterpolateToGetStressGivenExceedance(ByVal Ndat As Integer, _
                                                       ByVal Str() As Double, ByVal Exc() As Double, _
                                                       ByVal ExcVal As Double, _
                                                       ByRef StrVal As Double)
@@ -108,14 +108,13 @@ Partial Public Class Form1
 
     End Sub
     ''' <summary>
-    ''' Any failure ends at L0 and sets MyCount to 0, because MyCount0 is never assigned. This
+    ''' Any failure ends at L0 and sets MyCount to 0. This
     ''' covers a missing or locked file, a non-numeric line, a count outside the progress bar range,
     ''' and MaxVal 0, whose percent overflows Integer. For example, a count of 250 with MaxVal 1000
     ''' shows 25%.
     ''' </summary>
     Private Sub PlotProgress(ByRef MyCount As Integer, ByVal MinVal As Integer, ByVal MaxVal As Integer)
         On Error GoTo L0
-        Dim MyCount0 As Integer
         Dim percent As Integer
         Dim fs As New FileStream(ProgressFile, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
         Dim s As New StreamReader(fs)
@@ -128,7 +127,7 @@ Partial Public Class Form1
         Exit Sub
 L0:
         If fs IsNot Nothing Then fs.Close()
-        MyCount = MyCount0
+        MyCount = 0
     End Sub
 
     Private Sub Calculate()

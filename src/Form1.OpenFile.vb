@@ -412,7 +412,6 @@ Partial Public Class Form1
                 Chart1.ChartAreas(0).AxisY.Interval = Chart1Yinterval
             End If
 
-            '100:
             If Not Ndata_EIFS = 0 Then
                 If Chart2Xmax = 0 Then
                     Chart2Xmax = EIF_size(Ndata_EIFS - 1)
@@ -427,7 +426,6 @@ Partial Public Class Form1
                 Chart2.ChartAreas(0).AxisX.Interval = Chart2Xinterval
                 Chart2.ChartAreas(0).AxisY.Interval = Chart2Yinterval
             End If
-            '200:
             If Not Ndata_STR = 0 Then
                 If Chart3Xmax = 0 Then
                     Chart3Xmax = STR_x(Ndata_STR - 1)
@@ -446,7 +444,6 @@ Partial Public Class Form1
                 ' The Y axis labels use exponent notation with one tick per unit.
                 Chart3.ChartAreas(0).AxisY.LabelStyle.Format = "{0e00 }"
             End If
-            '300:
 
             If Not Ndata_RST = 0 Then
                 If Chart4Xmax = 0 Then
@@ -462,7 +459,6 @@ Partial Public Class Form1
                 Chart4.ChartAreas(0).AxisX.Interval = Chart4Xinterval
                 Chart4.ChartAreas(0).AxisY.Interval = Chart4Yinterval
             End If
-            '400:
 
             If Not Ndata_POD = 0 Then
                 If Chart5Xmax = 0 Then
@@ -478,7 +474,6 @@ Partial Public Class Form1
                 Chart5.ChartAreas(0).AxisX.Interval = Chart5Xinterval
                 Chart5.ChartAreas(0).AxisY.Interval = Chart5Yinterval
             End If
-            '500:
             If Not Ndata_Beta = 0 Then
                 If Chart6Xmax = 0 Then
                     Chart6Xmax = Beta_x(Ndata_Beta - 1)
@@ -493,7 +488,6 @@ Partial Public Class Form1
                 Chart6.ChartAreas(0).AxisX.Interval = Chart6Xinterval
                 Chart6.ChartAreas(0).AxisY.Interval = Chart6Yinterval
             End If
-            '600:
 
             Chart_RiskCurve.ChartAreas(0).AxisX.Minimum = Chart_RiskCurveXmin
             Chart_RiskCurve.ChartAreas(0).AxisX.Maximum = Chart_RiskCurveXmax

@@ -190,30 +190,26 @@ errorhandler:
         Return False
     End Function
     Public Sub ReArrangeFileList(ByRef Filename As Object)
-        ' Get current RECENTFILES list.
-        Dim RecentFilesArray As Object = GetAllSettings(My.Application.Info.Title, ThisKey)
-
-        ' Counter is never assigned and stays 0, so NewFile becomes the 1-based position of
-        ' Filename.
-        Dim Counter, NewFile As Short
+        ' NewFile becomes the 1-based position of Filename.
+        Dim NewFile As Short
         ' Set NewFile value to location in listbox array
         ' of recent file that was just opened.
         If Filename = ListBox1.Items(0) Then
-            NewFile = Counter + 1
+            NewFile = 1
         ElseIf Filename = ListBox1.Items(1) Then
-            NewFile = Counter + 2
+            NewFile = 2
         ElseIf Filename = ListBox1.Items(2) Then
-            NewFile = Counter + 3
+            NewFile = 3
         ElseIf Filename = ListBox1.Items(3) Then
-            NewFile = Counter + 4
+            NewFile = 4
         ElseIf Filename = ListBox1.Items(4) Then
-            NewFile = Counter + 5
+            NewFile = 5
         ElseIf Filename = ListBox1.Items(5) Then
-            NewFile = Counter + 6
+            NewFile = 6
         ElseIf Filename = ListBox1.Items(6) Then
-            NewFile = Counter + 7
+            NewFile = 7
         ElseIf Filename = ListBox1.Items(7) Then
-            NewFile = Counter + 8
+            NewFile = 8
         End If
 
         Dim f7, f6, f5, f4, f3, f2, f1 As String

@@ -244,7 +244,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Form2_MouseUp(sender As Object, e As MouseEventArgs) Handles Me.MouseUp
+    Private Sub Form1_MouseUp(sender As Object, e As MouseEventArgs) Handles Me.MouseUp
 
     End Sub
 
@@ -252,9 +252,6 @@ Partial Public Class Form1
     Private Sub ToolStripButton12_Click(sender As Object, e As EventArgs) Handles ToolStripButton12.Click
         '--Export parameters, and outputs to Excel... 
         Dim ExcelApp As Excel.Application
-        Dim cfile As String
-
-        cfile = My.Application.Info.DirectoryPath
 
         'Opens Excel and writes the parameters and curves into new sheets... 
         ExcelApp = New Excel.Application

@@ -482,7 +482,7 @@ L0:
             Stress_Limit = KC_AVG0 / Beta_y(Ndata_Beta - 1) / Math.Sqrt(3.141592654 * Beta_x(Ndata_Beta - 1))
         End If
         Dim StressGivenExceedance As Double
-        InterpolateToGetExceedanceGivenStress(Ndata_STR, STR_x, STR_y, SF, StressGivenExceedance)
+        InterpolateToGetStressGivenExceedance(Ndata_STR, STR_x, STR_y, SF, StressGivenExceedance)
         '' check whether there needs to extrapolate the EIFS distribution
         If EIF_CDF(Ndata_EIFS - 1) < 0.999999999 Then
             IsError = True

@@ -323,7 +323,7 @@ L1:
 
         On Error GoTo L0
         Dim s As String
-        Dim i, j, Ndata, k As Integer
+        Dim i, FileUnitSystem, k As Integer
         Dim OldNdata As Integer = Ndata_cgc, OldX() As Double = Cgc_time, OldY() As Double = Cgc_size
         Dim tmp As String
         OpenFileDialog1.FileName = ""
@@ -338,8 +338,8 @@ L1:
         ' res is 0 from here on, so a later read error still lets the caller run Update_Plot_Axes.
         res = 0
         Dim ss As IO.StreamReader = New IO.StreamReader(s)
-        Ndata = CType(ss.ReadLine, Integer)
-        If Ndata <> Unit_System Then
+        FileUnitSystem = CType(ss.ReadLine, Integer)
+        If FileUnitSystem <> Unit_System Then
             MessageBox0("The unit system in this data is not consistent with the unit system of the current project.", 0, True)
             res = 1
             ss.Close()
@@ -437,7 +437,7 @@ L0:
 
         On Error GoTo L0
         Dim s As String
-        Dim i, j, Ndata, k As Integer
+        Dim i, FileUnitSystem, k As Integer
         Dim OldNdata As Integer = Ndata_EIFS, OldX() As Double = EIF_size, OldY() As Double = EIF_CDF
         Dim tmp As String, parts() As String
         OpenFileDialog1.FileName = ""
@@ -449,9 +449,9 @@ L0:
 
         s = OpenFileDialog1.FileName
         Dim ss As IO.StreamReader = New IO.StreamReader(s)
-        Ndata = CType(ss.ReadLine, Integer)
+        FileUnitSystem = CType(ss.ReadLine, Integer)
         res = 0
-        If Ndata <> Unit_System Then
+        If FileUnitSystem <> Unit_System Then
             MessageBox0("The unit system in this data is not consistent with the unit system of the current project.", 0, True)
             res = 1
             ss.Close()
@@ -535,7 +535,7 @@ L0:
 
         On Error GoTo L0
         Dim s As String
-        Dim i, j, Ndata, k As Integer
+        Dim i, FileUnitSystem, k As Integer
         Dim OldNdata As Integer = Ndata_STR, OldX() As Double = STR_x, OldY() As Double = STR_y
         Dim tmp As String, parts() As String
         OpenFileDialog1.FileName = ""
@@ -547,9 +547,9 @@ L0:
 
         s = OpenFileDialog1.FileName
         Dim ss As IO.StreamReader = New IO.StreamReader(s)
-        Ndata = CType(ss.ReadLine, Integer)
+        FileUnitSystem = CType(ss.ReadLine, Integer)
         res = 0
-        If Ndata <> Unit_System Then
+        If FileUnitSystem <> Unit_System Then
             MessageBox0("The unit system in this data is not consistent with the unit system of the current project.", 0, True)
             res = 1
             ss.Close()
@@ -635,7 +635,7 @@ L0:
 
         On Error GoTo L0
         Dim s As String
-        Dim i, j, Ndata, k As Integer
+        Dim i, FileUnitSystem, k As Integer
         Dim OldNdata As Integer = Ndata_RST, OldX() As Double = RST_x, OldY() As Double = RST_y
         Dim tmp As String, parts() As String
         OpenFileDialog1.FileName = ""
@@ -647,9 +647,9 @@ L0:
 
         s = OpenFileDialog1.FileName
         Dim ss As IO.StreamReader = New IO.StreamReader(s)
-        Ndata = CType(ss.ReadLine, Integer)
+        FileUnitSystem = CType(ss.ReadLine, Integer)
         res = 0
-        If Ndata <> Unit_System Then
+        If FileUnitSystem <> Unit_System Then
             MessageBox0("The unit system in this data is not consistent with the unit system of the current project.", 0, True)
             res = 1
             ss.Close()
@@ -728,7 +728,7 @@ L0:
 
         On Error GoTo L0
         Dim s As String
-        Dim i, j, Ndata, k As Integer
+        Dim i, FileUnitSystem, k As Integer
         Dim OldNdata As Integer = Ndata_POD, OldX() As Double = POD_x, OldY() As Double = POD_y
         Dim tmp As String, parts() As String
         OpenFileDialog1.FileName = ""
@@ -740,9 +740,9 @@ L0:
 
         s = OpenFileDialog1.FileName
         Dim ss As IO.StreamReader = New IO.StreamReader(s)
-        Ndata = CType(ss.ReadLine, Integer)
+        FileUnitSystem = CType(ss.ReadLine, Integer)
         res = 0
-        If Ndata <> Unit_System Then
+        If FileUnitSystem <> Unit_System Then
             MessageBox0("The unit system in this data is not consistent with the unit system of the current project.", 0, True)
             res = 1
             ss.Close()
@@ -800,7 +800,7 @@ L0:
 
         On Error GoTo L0
         Dim s As String
-        Dim i, j, Ndata, k As Integer
+        Dim i, FileUnitSystem, k As Integer
         Dim OldNdata As Integer = Ndata_Beta, OldX() As Double = Beta_x, OldY() As Double = Beta_y
         Dim tmp As String, parts() As String
         OpenFileDialog1.FileName = ""
@@ -812,9 +812,9 @@ L0:
 
         s = OpenFileDialog1.FileName
         Dim ss As IO.StreamReader = New IO.StreamReader(s)
-        Ndata = CType(ss.ReadLine, Integer)
+        FileUnitSystem = CType(ss.ReadLine, Integer)
         res = 0
-        If Ndata <> Unit_System Then
+        If FileUnitSystem <> Unit_System Then
             MessageBox0("The unit system in this data is not consistent with the unit system of the current project.", 0, True)
             res = 1
             ss.Close()
@@ -1100,13 +1100,13 @@ L0:
         On Error GoTo L0
 
         Dim s As String
-        Dim i, j, Ndata As Integer
-        Dim fname As String
+        Dim i, Ndata As Integer
+        Dim DataName As String
         ' The count leaves out the new row, which matches the number of point lines written below.
         Ndata = DataGridView12.RowCount - 1
         Select Case Curr_Data
             Case 1
-                fname = " Crack growth cruve data"
+                DataName = " Crack growth cruve data"
                 SaveFileDialog1.Filter = "CGC|*.CGC"
                 If SaveFileDialog1.ShowDialog <> DialogResult.OK Then
                     Exit Sub
@@ -1130,7 +1130,7 @@ L0:
                 ss.Close()
                 ss = Nothing
             Case 2
-                fname = " EIFS distribution data"
+                DataName = " EIFS distribution data"
                 SaveFileDialog1.Filter = "EIF|*.EIF"
                 If SaveFileDialog1.ShowDialog <> DialogResult.OK Then
                     Exit Sub
@@ -1157,7 +1157,7 @@ L0:
                 ss = Nothing
 
             Case 3
-                fname = " Peak Stress Distribution data"
+                DataName = " Peak Stress Distribution data"
                 SaveFileDialog1.Filter = "STR|*.STR"
                 If SaveFileDialog1.ShowDialog <> DialogResult.OK Then
                     Exit Sub
@@ -1180,7 +1180,7 @@ L0:
                 ss = Nothing
 
             Case 4
-                fname = " Residual strength curve data"
+                DataName = " Residual strength curve data"
                 SaveFileDialog1.Filter = "RST|*.RST"
                 If SaveFileDialog1.ShowDialog <> DialogResult.OK Then
                     Exit Sub
@@ -1203,7 +1203,7 @@ L0:
                 ss = Nothing
 
             Case 5
-                fname = " POD curve data"
+                DataName = " POD curve data"
                 SaveFileDialog1.Filter = "POD|*.POD"
                 If SaveFileDialog1.ShowDialog <> DialogResult.OK Then
                     Exit Sub
@@ -1226,7 +1226,7 @@ L0:
                 ss = Nothing
 
             Case 6
-                fname = " Beta curve data"
+                DataName = " Beta curve data"
                 SaveFileDialog1.Filter = "BET|*.BET"
                 If SaveFileDialog1.ShowDialog <> DialogResult.OK Then
                     Exit Sub
@@ -1251,7 +1251,7 @@ L0:
             ' The risk result file has the same header but no notes section, so the curve readers
             ' cannot load it.
             Case 7
-                fname = " Probability of Failure (POF) result curve"
+                DataName = " Probability of Failure (POF) result curve"
                 SaveFileDialog1.Filter = "txt|*.txt"
                 If SaveFileDialog1.ShowDialog <> DialogResult.OK Then
                     Exit Sub
@@ -1275,7 +1275,7 @@ L0:
         Exit Sub
 L0:
         IsError = True
-        MessageBox("An error was found reading the " & fname & ".")
+        MessageBox("An error was found reading the " & DataName & ".")
 
     End Sub
 
@@ -1418,7 +1418,7 @@ L0:
         NeedToUPdate_Results = True
     End Sub
 
-    Private Sub DataGridView1_CellContentClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView12.CellContentClick
+    Private Sub DataGridView12_CellContentClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView12.CellContentClick
 
     End Sub
 
@@ -1428,7 +1428,7 @@ L0:
     Private Sub DataGridView12_CellMouseDown(sender As Object, e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView12.CellMouseDown
         ' One height is used for every row. Row resizing is turned off in the designer, so all
         ' rows keep the height of row 0. Rows(0) always exists because of the new row.
-        Dim g_w As Single = DataGridView12.Rows(0).Height
+        Dim RowHeight As Single = DataGridView12.Rows(0).Height
         Dim Col1_w As Single = DataGridView12.Columns(0).Width
         Dim Col2_w As Single = DataGridView12.Columns(1).Width
         Dim Col3_w As Single = DataGridView12.Columns(2).Width
@@ -1448,8 +1448,7 @@ L0:
                 Case 2
                     sX = Col1_w + Col2_w + Col3_w
             End Select
-            Dim k As Integer = DataGridView12.CurrentCellAddress.Y
-            sY = g_w * k
+            sY = RowHeight * DataGridView12.CurrentCellAddress.Y
             ContextMenuStrip1.Show(DataGridView12, sX, sY)
 
         End If
@@ -1540,7 +1539,6 @@ L0:
     Private Sub DeleteRowToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles DeleteRowToolStripMenuItem.Click
         On Error GoTo L0
         Dim index As Integer
-        Dim iRowCount As Integer = DataGridView12.SelectedRows.Count
 
 
         ' Rows are removed from the last selected one back to the first, because SelectedRows
@@ -1583,7 +1581,6 @@ L0:
         Dim workbk As Microsoft.Office.Interop.Excel.Workbook
         Dim Sheet1 As Microsoft.Office.Interop.Excel.Worksheet
 
-        Dim s0 As String = My.Application.Info.DirectoryPath
 
 
         xlApp = New Microsoft.Office.Interop.Excel.Application

@@ -502,7 +502,7 @@ Module Module1
             Form1.Chart_RiskCurve.Series(i).Points.Clear()
         Next
     End Sub
-    Public Sub Text_Annotate_Given_Chart_Coordinate_and_Text(ByVal MyForm As Object, ByVal MyFormChart As Object, ByVal Xcoor As Double, ByVal Ycoor As Double, ByVal MyFontName As String, ByVal MyFontSize As Object, ByVal MyFontColor As Object, ByVal AnnotateWidth As Long, ByVal sStr As String)
+    Public Sub Text_Annotate_Given_Chart_Coordinate_and_Text(ByVal TargetChart As Object, ByVal TargetChartArea As Object, ByVal Xcoor As Double, ByVal Ycoor As Double, ByVal MyFontName As String, ByVal MyFontSize As Object, ByVal MyFontColor As Object, ByVal AnnotateWidth As Long, ByVal sStr As String)
         Dim txtAnnotate1 As DataVisualization.Charting.TextAnnotation
         txtAnnotate1 = New DataVisualization.Charting.TextAnnotation
         txtAnnotate1.ForeColor = MyFontColor
@@ -514,17 +514,17 @@ Module Module1
         txtAnnotate1.AllowTextEditing = False
         txtAnnotate1.IsSizeAlwaysRelative = False
         txtAnnotate1.Alignment = Drawing.ContentAlignment.TopLeft
-        txtAnnotate1.AxisX = MyFormChart.AxisX
-        txtAnnotate1.AxisY = MyFormChart.AxisY
+        txtAnnotate1.AxisX = TargetChartArea.AxisX
+        txtAnnotate1.AxisY = TargetChartArea.AxisY
         txtAnnotate1.X = Xcoor
         txtAnnotate1.Y = Ycoor
         txtAnnotate1.Width = AnnotateWidth
         txtAnnotate1.Text = sStr
-        MyForm.Annotations.Add(txtAnnotate1)
+        TargetChart.Annotations.Add(txtAnnotate1)
     End Sub
 
 
-    Public Sub Rectangle_Annotate_Given_Chart_Coordinate_and_Text(ByVal MyForm As Object, ByVal MyFormChart As Object, ByVal Xcoor As Double, ByVal Ycoor As Double, ByVal MyFontName As String, ByVal MyFontSize As Object, ByVal MyFontColor As Object, ByVal AnnotateWidth As Long, ByVal sStr As String)
+    Public Sub Rectangle_Annotate_Given_Chart_Coordinate_and_Text(ByVal TargetChart As Object, ByVal TargetChartArea As Object, ByVal Xcoor As Double, ByVal Ycoor As Double, ByVal MyFontName As String, ByVal MyFontSize As Object, ByVal MyFontColor As Object, ByVal AnnotateWidth As Long, ByVal sStr As String)
         Dim txtAnnotate As DataVisualization.Charting.RectangleAnnotation
         txtAnnotate = New DataVisualization.Charting.RectangleAnnotation
         txtAnnotate.LineColor = Color.Transparent
@@ -539,21 +539,21 @@ Module Module1
         txtAnnotate.AllowTextEditing = False
         txtAnnotate.IsSizeAlwaysRelative = False
         txtAnnotate.Alignment = Drawing.ContentAlignment.BottomCenter
-        txtAnnotate.AxisX = MyFormChart.AxisX
-        txtAnnotate.AxisY = MyFormChart.AxisY
+        txtAnnotate.AxisX = TargetChartArea.AxisX
+        txtAnnotate.AxisY = TargetChartArea.AxisY
         txtAnnotate.X = Xcoor
         txtAnnotate.Y = Ycoor
         txtAnnotate.Width = AnnotateWidth
         txtAnnotate.Text = sStr
-        MyForm.Annotations.Add(txtAnnotate)
+        TargetChart.Annotations.Add(txtAnnotate)
     End Sub
 
-    Public Sub DeleteAnnotation(ByVal MyForm As Object)
-        Dim htext1 As DataVisualization.Charting.Annotation = Nothing
-        For Each ann In MyForm.Annotations
-            htext1 = ann
+    Public Sub DeleteAnnotation(ByVal TargetChart As Object)
+        Dim LastAnnotation As DataVisualization.Charting.Annotation = Nothing
+        For Each ann In TargetChart.Annotations
+            LastAnnotation = ann
         Next
-        MyForm.Annotations.Remove(htext1)
+        TargetChart.Annotations.Remove(LastAnnotation)
 
     End Sub
     Public Sub MessageBox(ByVal txt As String)

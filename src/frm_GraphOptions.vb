@@ -67,9 +67,9 @@ Public Class frm_GraphOptions
                         Form1.Chart1.ChartAreas("CGcurve").AxisX.Minimum = Chart1Xmin
                         ' The axis maximum is the entered maximum times 1.1, which leaves room
                         ' above the data. An entered maximum of 50 gives an axis maximum of 55.
-                        Form1.Chart1.ChartAreas("CGcurve").AxisX.Maximum = Chart1Xmax * 1.1.ToString("0.0")
+                        Form1.Chart1.ChartAreas("CGcurve").AxisX.Maximum = Chart1Xmax * 1.1
                         Form1.Chart1.ChartAreas("CGcurve").AxisY.Minimum = Chart1Ymin
-                        Form1.Chart1.ChartAreas("CGcurve").AxisY.Maximum = Chart1Ymax * 1.1.ToString("0.0")
+                        Form1.Chart1.ChartAreas("CGcurve").AxisY.Maximum = Chart1Ymax * 1.1
                         Form1.Chart1.ChartAreas("CGcurve").AxisX.Interval = Chart1Xinterval
                         Form1.Chart1.ChartAreas("CGcurve").AxisY.Interval = Chart1Yinterval
                     End If
@@ -118,9 +118,9 @@ Public Class frm_GraphOptions
                 Exit Sub
             Else 'if correct, set data
                 Form1.Chart2.ChartAreas("EIFS").AxisX.Minimum = Chart2Xmin
-                Form1.Chart2.ChartAreas("EIFS").AxisX.Maximum = Chart2Xmax * 1.1.ToString("0.0")
+                Form1.Chart2.ChartAreas("EIFS").AxisX.Maximum = Chart2Xmax * 1.1
                 Form1.Chart2.ChartAreas("EIFS").AxisY.Minimum = Chart2Ymin
-                Form1.Chart2.ChartAreas("EIFS").AxisY.Maximum = Chart2Ymax * 1.1.ToString("0.0")
+                Form1.Chart2.ChartAreas("EIFS").AxisY.Maximum = Chart2Ymax * 1.1
                 Form1.Chart2.ChartAreas("EIFS").AxisX.Interval = Chart2Xinterval
                 Form1.Chart2.ChartAreas("EIFS").AxisY.Interval = Chart2Yinterval
             End If
@@ -195,9 +195,9 @@ Public Class frm_GraphOptions
                 Exit Sub
             Else 'if correct set varibles
                 Form1.Chart3.ChartAreas("CGcurve").AxisX.Minimum = Chart3Xmin
-                Form1.Chart3.ChartAreas("CGcurve").AxisX.Maximum = Chart3Xmax * 1.1.ToString("0.0")
+                Form1.Chart3.ChartAreas("CGcurve").AxisX.Maximum = Chart3Xmax * 1.1
                 Form1.Chart3.ChartAreas("CGcurve").AxisY.Minimum = Chart3Ymin
-                Form1.Chart3.ChartAreas("CGcurve").AxisY.Maximum = Chart3Ymax * 1.1.ToString("0.0")
+                Form1.Chart3.ChartAreas("CGcurve").AxisY.Maximum = Chart3Ymax * 1.1
                 Form1.Chart3.ChartAreas("CGcurve").AxisX.Interval = Chart3Xinterval
                 Form1.Chart3.ChartAreas("CGcurve").AxisY.Interval = Chart3Yinterval
             End If
@@ -249,9 +249,9 @@ Public Class frm_GraphOptions
                 Exit Sub
             Else 'if correct, set variables
                 Form1.Chart4.ChartAreas("CGcurve").AxisX.Minimum = Chart4Xmin
-                Form1.Chart4.ChartAreas("CGcurve").AxisX.Maximum = Chart4Xmax * 1.1.ToString("0.0")
+                Form1.Chart4.ChartAreas("CGcurve").AxisX.Maximum = Chart4Xmax * 1.1
                 Form1.Chart4.ChartAreas("CGcurve").AxisY.Minimum = Chart4Ymin
-                Form1.Chart4.ChartAreas("CGcurve").AxisY.Maximum = Chart4Ymax * 1.1.ToString("0.0")
+                Form1.Chart4.ChartAreas("CGcurve").AxisY.Maximum = Chart4Ymax * 1.1
                 Form1.Chart4.ChartAreas("CGcurve").AxisX.Interval = Chart4Xinterval
                 Form1.Chart4.ChartAreas("CGcurve").AxisY.Interval = Chart4Yinterval
             End If
@@ -299,9 +299,9 @@ Public Class frm_GraphOptions
                 Exit Sub
             Else 'else set chart 
                 Form1.Chart5.ChartAreas("CGcurve").AxisX.Minimum = Chart5Xmin
-                Form1.Chart5.ChartAreas("CGcurve").AxisX.Maximum = Chart5Xmax * 1.1.ToString("0.0")
+                Form1.Chart5.ChartAreas("CGcurve").AxisX.Maximum = Chart5Xmax * 1.1
                 Form1.Chart5.ChartAreas("CGcurve").AxisY.Minimum = Chart5Ymin
-                Form1.Chart5.ChartAreas("CGcurve").AxisY.Maximum = Chart5Ymax * 1.1.ToString("0.0")
+                Form1.Chart5.ChartAreas("CGcurve").AxisY.Maximum = Chart5Ymax * 1.1
                 Form1.Chart5.ChartAreas("CGcurve").AxisX.Interval = Chart5Xinterval
                 Form1.Chart5.ChartAreas("CGcurve").AxisY.Interval = Chart5Yinterval
             End If
@@ -347,9 +347,9 @@ Public Class frm_GraphOptions
                 Exit Sub
             Else 'else set chart
                 Form1.Chart6.ChartAreas("CGcurve").AxisX.Minimum = Chart6Xmin
-                Form1.Chart6.ChartAreas("CGcurve").AxisX.Maximum = Chart6Xmax * 1.1.ToString("0.0")
+                Form1.Chart6.ChartAreas("CGcurve").AxisX.Maximum = Chart6Xmax * 1.1
                 Form1.Chart6.ChartAreas("CGcurve").AxisY.Minimum = Chart6Ymin
-                Form1.Chart6.ChartAreas("CGcurve").AxisY.Maximum = Chart6Ymax * 1.1.ToString("0.0")
+                Form1.Chart6.ChartAreas("CGcurve").AxisY.Maximum = Chart6Ymax * 1.1
                 Form1.Chart6.ChartAreas("CGcurve").AxisX.Interval = Chart6Xinterval
                 Form1.Chart6.ChartAreas("CGcurve").AxisY.Interval = Chart6Yinterval
             End If
@@ -562,7 +562,7 @@ error_block:
 
     End Sub
 
-    Private Sub TextBox3_TextChanged(sender As Object, e As EventArgs) Handles TextBox31.TextChanged
+    Private Sub TextBox31_TextChanged(sender As Object, e As EventArgs) Handles TextBox31.TextChanged
 
     End Sub
 
