@@ -178,9 +178,10 @@ Partial Public Class Form1
             Chart3Xmax = reader_s.ReadLine
             Chart3Ymin = reader_s.ReadLine
             Chart3Ymax = reader_s.ReadLine
-            ' The Chart3 limits are replaced when missing: an X maximum under 0.01 becomes 10, a
-            ' zero Y minimum becomes 1e-9, and a zero Y maximum becomes 1.
-            If Chart3Xmax < 0.01 Then
+            ' The Chart3 limits are replaced when missing: an X maximum under 0.01 becomes 10 when
+            ' there is no stress table (else a zero one becomes the largest stress below), a zero
+            ' Y minimum becomes 1e-9, and a zero Y maximum becomes 1.
+            If Chart3Xmax < 0.01 And Ndata_STR = 0 Then
                 Chart3Xmax = 10
             End If
             If Chart3Ymin = 0 Then
@@ -195,13 +196,13 @@ Partial Public Class Form1
             Chart4Xmax = reader_s.ReadLine
             Chart4Ymin = reader_s.ReadLine
             Chart4Ymax = reader_s.ReadLine
-            ' A beta factor project (KC_VARY0 not 0) may have no residual strength points; its
-            ' stored Chart4 limits then stay as they are.
-            If Chart4Xmax = 0 And (Ndata_RST > 0 Or KC_VARY0 = 0) Then
+            ' A beta factor project (KC_VARY0 not 0), or one saved before any table was entered, may
+            ' have no residual strength points; its stored Chart4 limits then stay as they are.
+            If Chart4Xmax = 0 And Ndata_RST > 0 Then
                 Chart4Xmax = RST_x(Ndata_RST - 1)
             End If
-            If Chart4Ymax = 0 And (Ndata_RST > 0 Or KC_VARY0 = 0) Then
-                Chart4Ymax = RST_y(Ndata_RST - 1)
+            If Chart4Ymax = 0 And Ndata_RST > 0 Then
+                Chart4Ymax = RST_y(0)
             End If
 
             Chart5Xmin = reader_s.ReadLine
@@ -293,7 +294,7 @@ Partial Public Class Form1
 
             Chart3Xmin = reader_s.ReadLine
             Chart3Xmax = reader_s.ReadLine
-            If Chart3Xmax < 0.01 Then
+            If Chart3Xmax < 0.01 And Ndata_STR = 0 Then
                 Chart3Xmax = 10
             End If
             Chart3Ymin = reader_s.ReadLine
@@ -309,11 +310,11 @@ Partial Public Class Form1
             Chart4Xmax = reader_s.ReadLine
             Chart4Ymin = reader_s.ReadLine
             Chart4Ymax = reader_s.ReadLine
-            If Chart4Xmax = 0 And (Ndata_RST > 0 Or KC_VARY0 = 0) Then
+            If Chart4Xmax = 0 And Ndata_RST > 0 Then
                 Chart4Xmax = RST_x(Ndata_RST - 1)
             End If
-            If Chart4Ymax = 0 And (Ndata_RST > 0 Or KC_VARY0 = 0) Then
-                Chart4Ymax = RST_y(Ndata_RST - 1)
+            If Chart4Ymax = 0 And Ndata_RST > 0 Then
+                Chart4Ymax = RST_y(0)
             End If
 
             Chart5Xmin = reader_s.ReadLine
@@ -450,7 +451,7 @@ Partial Public Class Form1
                     Chart4Xmax = RST_x(Ndata_RST - 1)
                 End If
                 If Chart4Ymax = 0 Then
-                    Chart4Ymax = RST_y(Ndata_RST - 1)
+                    Chart4Ymax = RST_y(0)
                 End If
                 Chart4.ChartAreas(0).AxisX.Minimum = Chart4Xmin
                 Chart4.ChartAreas(0).AxisX.Maximum = Chart4Xmax

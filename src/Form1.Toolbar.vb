@@ -142,6 +142,7 @@ Partial Public Class Form1
         Ndata_STR = 0
         Ndata_RST = 0
         Ndata_Beta = 0
+        Ndata_POD = 0
         ' Chart5 is cleared below, so the parameters dialog draws a lognormal POD again.
         LognormParamChanged = True
 

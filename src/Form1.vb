@@ -464,9 +464,10 @@ L0:
 
 
     Private Sub ToolStripButton1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
-        ' The run button is disabled before the parameters dialog opens.
+        ' The run button is disabled while the parameters dialog is open, then set from the data.
         ToolStripButton2.Enabled = False
         frm_Parameters.ShowDialog()
+        RunAnalysis_Enable()
     End Sub
     Private Sub ToolStripButton2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
         ' SF is the exceedance level at which the peak stress is looked up.

@@ -933,6 +933,14 @@ L0:
         RunAnalysis_Enable()
     End Sub
 
+    ''' <summary>
+    ''' Any close disposes the form, so the next use of the default instance starts with an empty
+    ''' grid.
+    ''' </summary>
+    Private Sub Form2_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        Dispose()
+    End Sub
+
 
     Private Sub Form2_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         Dim i As Integer
@@ -951,7 +959,8 @@ L0:
 
     ''' <summary>
     ''' Sizes and places the form, then appends rows from the global arrays for Curr_Data. The grid
-    ''' must already be cleared by the caller.
+    ''' must already be empty: the importers clear it, and each load is of a new form (closing
+    ''' disposes it).
     ''' </summary>
     Public Sub FillOutForm()
 

@@ -112,6 +112,8 @@ Module Module1
             Form1.Chart_RiskCurve.Series(buf(i)).ChartType = DataVisualization.Charting.SeriesChartType.Line
             Form1.Chart_RiskCurve.Series(buf(i)).BorderWidth = 4
         Next
+        ' The project starts with the empty risk curve, which Save and the Excel export write.
+        Clear_Risk_Curve()
 
     End Sub
 

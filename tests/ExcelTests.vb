@@ -41,6 +41,7 @@ Public Class ExcelTests
 
     <Test> Public Sub Summary_HasASheetPerTableAndTheParameters()
         SampleProject()
+        Analysis_points = Nothing : SFPoF = Nothing ' no risk curve yet, as at the program's start
         Dim main = MainWindowBehindLicence()
         main.ToolStripButton12.Enabled = True
         main.ToolStripButton12.PerformClick()
@@ -51,6 +52,7 @@ Public Class ExcelTests
         Assert.AreEqual({"POI = ", "1"}, {Cell(parameters, "A10"), Cell(parameters, "B10")})
         Assert.AreEqual(CStr(MyProject.Forms.frm_Parameters.ComboBox1.SelectedIndex + 1), Cell(parameters, "B9"))
         Assert.AreEqual({"Stress (ksi)", "60"}, {Cell(book("Stress exceedance"), "A1"), Cell(book("Stress exceedance"), "A7")})
+        Assert.AreEqual({"0", "0"}, {Cell(book("SFPoF curve"), "A2"), Cell(book("SFPoF curve"), "B2")}, "the empty curve")
         Assert.IsFalse(Application.OpenForms.OfType(Of MyMessageBox)().Any(Function(f) f.Visible), "the waiting message is closed")
         Dim first = Application.OpenForms.Cast(Of Form)().Last(Function(f) f.Text.EndsWith("Excel stand-in")).Text
         main.ToolStripButton12.PerformClick()

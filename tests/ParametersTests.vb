@@ -66,6 +66,17 @@ Public Class ParametersTests
         Answer(Of Form3)(Sub(f) f.Button3.PerformClick())
         main.ToolStripButton8.PerformClick()
         Assert.AreEqual(2, Ndata_INSP)
+
+        ' A new project with a tabulated POD starts without the lognormal table of this one.
+        Answer(Of Form3)(Sub(f) f.Button2.PerformClick())
+        Answer(Of Form5)(Sub(f) f.OK_Button.PerformClick())
+        Answer(Of frm_Parameters)(Sub(f)
+                                      Enter(f, "60000", "0.9", "0.5", "20000")
+                                      f.PODTabulated.Checked = True
+                                      f.OK_Button.PerformClick()
+                                  End Sub)
+        main.ToolStripButton8.PerformClick()
+        Assert.AreEqual({0, 0}, {Ndata_POD, main.Chart5.Series(0).Points.Count})
     End Sub
 
     <Test> Public Sub Parameters_StoreNumbersRefuseOthersAndCancelKeepsTheValues()
@@ -92,6 +103,7 @@ Public Class ParametersTests
         Assert.IsFalse(main.Chart4.Visible OrElse main.Chart5.Visible OrElse main.ToolStripButton3.Visible)
         Assert.AreEqual(-1, MyProject.Forms.frm_Parameters.ComboBox1.SelectedIndex, "no inspections: no selection")
         Assert.IsFalse(main.ToolStripButton2.Enabled, "no beta factors yet")
+        Ndata_Beta = 2 : Beta_x = {0.01, 1} : Beta_y = {1, 1.2}
         Answer(Of frm_Parameters)(Sub(f)
                                       f.FinalTime.Text = "1000"
                                       f.KcConstant.Checked = True
@@ -99,6 +111,7 @@ Public Class ParametersTests
                                   End Sub)
         main.ToolStripButton1.PerformClick()
         Assert.AreEqual({40000, 1}, {NT_MAX0, KC_VARY0})
+        Assert.IsTrue(main.ToolStripButton2.Enabled, "Cancel leaves Run as the data decide")
     End Sub
 
     <Test> Public Sub Parameters_RedrawTheLognormalPODOnlyWhenItChanges()

@@ -56,8 +56,8 @@ Public Class ProjectTests
     End Function
 
     <Test> Public Sub Save_WritesTheProjectInOrderAndListsIt()
-        Sample()
         Dim main = MainWindowBehindLicence()
+        Sample()
         Dim path = Save(main)
         Dim lines = IO.File.ReadAllLines(path), text = String.Join("|", lines)
         Assert.AreEqual(176, lines.Length)
@@ -72,11 +72,12 @@ Public Class ProjectTests
     End Sub
 
     <Test> Public Sub Open_AsksToSaveFirstAndBringsTheProjectBackWhole()
+        Dim main = MainWindowBehindLicence()
         Sample()
         KC_VARY0 = 1 : Ndata_Beta = 2 : Beta_x = {0.01, 1} : Beta_y = {1, 1.2} : Ndata_RST = 1 : RST_x = {0.1} : RST_y = {0.1}
-        Dim path = Save(MainWindowBehindLicence())
+        Dim path = Save(main)
+        main = MainWindowBehindLicence()
         SampleProject()
-        Dim main = MainWindowBehindLicence()
         ProjectToSave = True
         Answer(Of Form3)(Sub(f) f.Button3.PerformClick())
         main.ToolStripButton5.PerformClick()
@@ -92,6 +93,10 @@ Public Class ProjectTests
         Assert.AreEqual(9, main.Chart1.Series(0).Points.Count)
         Assert.IsTrue(main.Chart_RiskCurve.Visible)
         Assert.AreEqual(4, main.Chart_RiskCurve.Series(0).Points.Count)
+        Sample()
+        Chart3Xmax = 0 : Chart4Ymax = 0 ' as typed tables leave them
+        Open(main, Save(main))
+        Assert.AreEqual({60, 60}, {main.Chart3.ChartAreas(0).AxisX.Maximum, main.Chart4.ChartAreas(0).AxisY.Maximum}, "the largest stress and strength")
     End Sub
 
     <Test> Public Sub Open_RefusesTruncatedOrForeignFilesButOpensABetaProject()
@@ -105,7 +110,8 @@ Public Class ProjectTests
         Open(main, Save(main))
         Assert.AreEqual(0, Ndata_RST, "a beta project with no residual strength points")
         CollectionAssert.DoesNotContain(Messages, Refused)
-        IO.File.WriteAllLines(cut, IO.File.ReadAllLines(cut).Take(40))
+        Dim text = IO.File.ReadAllText(cut)
+        IO.File.WriteAllText(cut, text.Substring(0, text.IndexOf("E-") + 2)) ' cut inside a number
         IO.File.WriteAllText(foreign, "not a project")
         Open(main, cut)
         Open(main, foreign)

@@ -85,6 +85,23 @@ Public Class StartTests
         Answer(Of Form3)(Sub(f) f.Button2.PerformClick())
         main.ToolStripButton7.PerformClick()
         Assert.IsTrue(main.IsDisposed)
+        ' Yes before any risk curve exists saves the empty curve, which opens again.
+        SampleProject() ' then no tables, chart limits or risk curve, as at the program's start
+        Ndata_cgc = 0 : Ndata_EIFS = 0 : Ndata_STR = 0 : Ndata_RST = 0 : Chart4Xmax = 0 : Chart4Ymax = 0
+        Analysis_points = Nothing : SFPoF = Nothing
+        main = MainWindowBehindLicence()
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "frin-" & Guid.NewGuid().ToString("N") & ".frin")
+        Answer(Of Form3)(Sub(f) f.Button1.PerformClick())
+        AnswerFile(path)
+        main.ToolStripButton7.PerformClick()
+        Assert.IsTrue(main.IsDisposed)
+        main = MainWindowBehindLicence()
+        ProjectToSave = False
+        AnswerFile(path)
+        main.ToolStripButton5.PerformClick()
+        IO.File.Delete(path)
+        Assert.IsEmpty(Messages, "opened without a message")
+        Assert.AreEqual({0.0}, Analysis_points)
     End Sub
 
     <Test> Public Sub ClosingTheWindow_AsksToSaveWithoutCancel()

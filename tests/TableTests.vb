@@ -54,6 +54,11 @@ Public Class TableTests
 
     <Test> Public Sub EditTable_StoresAndPlotsEachKind()
         POD_TYPE0 = 1
+        Answer(Of Form2)(Sub(f) f.Close()) ' the window's close button
+        MouseDown(main.Chart1)
+        Dim shown As String = Nothing
+        Edit(main.Chart2, Sub(f) shown = f.Text & " " & (f.DataGridView12.RowCount - 1))
+        Assert.AreEqual("EIFS Distribution 5", shown, "just the stored rows of the table clicked")
         Dim rising = {"0 0", "0.5 0.5", "1 0.9"}
         Edit(main.Chart1, Sub(f) Fill(f, rising))
         Edit(main.Chart2, Sub(f) Fill(f, rising))
