@@ -288,11 +288,10 @@ Public Class Form2
         If NeedToUPdate_Results = True Then
             Clear_Risk_Curve()
         End If
-        ' Disposing raises Form2_Disposed, which calls RunAnalysis_Enable. Any step that must
-        ' finish before that belongs above this line. Closing first ends the dialog, which gives
-        ' the main window back (on Mono a dialog only disposed leaves it disabled).
+        ' Closing ends the dialog and disposes the form (Form2_FormClosed), which raises
+        ' Form2_Disposed, which calls RunAnalysis_Enable. Any step that must finish before that
+        ' belongs above this line.
         Me.Close()
-        Me.Dispose()
 
         Exit Sub
 L1:
